@@ -1,0 +1,50 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PictureBox7 As PictureBox
+    Friend WithEvents GroupsListView As ListView
+    Friend WithEvents GroupPolicyListView As ListView
+    Friend WithEvents UsersListView As ListView
+    Friend WithEvents ListViewContextMenu As ContextMenuStrip
+    Friend WithEvents RunToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PropertiesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ViewQueryPropertiesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CheckForUpdatesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents UserGuideToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PrintersPanel As Panel
+    Friend WithEvents PrintersListView As ListView
+    Friend WithEvents PictureBox6 As PictureBox
+    Friend WithEvents EditToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DeleteToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents DGVMenu As ContextMenuStrip
+    Friend WithEvents CopyToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RenameSelectedQueryToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RenameToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents QueryImages As ImageList
+    Friend WithEvents ExportResultsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ExportBtn As Button
+    Friend WithEvents LowNewQueryBtn As Button
+    Friend WithEvents CopyRowToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SplitContainer1 As SplitContainer
+    Friend WithEvents CustomOnlyCompChk As CheckBox
+    Friend WithEvents CustomOnlyContactsChk As CheckBox
+    Friend WithEvents CustomOnlyContainersChk As CheckBox
+    Friend WithEvents CustomOnlyGroupsChk As CheckBox
+    Friend WithEvents CustomOnlyGpoChk As CheckBox
+    Friend WithEvents CustomOnlyPrintersChk As CheckBox
+    Friend WithEvents CustomOnlyUsersChk As CheckBox
+    Friend WithEvents CopyColumnMenuItem As ToolStripMenuItem
+    Friend WithEvents SearchTab As TabPage
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents ClearSearchResultsBtn As Button
+    Friend WithEvents SearchBtn As Button
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents PictureBox8 As PictureBox
+    Friend WithEvents QueryNameBox As TextBox
+    Friend WithEvents QuerySearchResultsListView As ListView
+    Friend WithEvents NameCol As ColumnHeader
+    Friend WithEvents TypeCol As ColumnHeader
+    Friend WithEvents TypeImages As ImageList
+End Class
