@@ -701,7 +701,7 @@ Public Class QueryRunner
                     ' If the parameter attribute is also an included attribute then add its value to the results dictionary
                     If IncludedAttributes.Contains(ResultParameter.Attribute) Then
 
-                      If ResultParameter.Attribute.TypeOfValue = ADAttribute.ExpectedValueType.StringValue Then
+                      If ResultParameter.Attribute.TypeOfValue = ADAttribute.ExpectedValueType.ADObjectNameValue Then
                         If ResultParameter.Attribute.MultiValue = True Then
                           AttributesAndValues.Add(ResultParameter.Attribute.UniqueID, CombineMultipleObjectNames(CType(ParameterAttributeValue, List(Of String)), True))
                         Else
@@ -1022,7 +1022,7 @@ Public Class QueryRunner
 
             Dim CurrentAttributeValue As Object = GetAttributeValue(CurrentResult, Attribute)
 
-            If Attribute.TypeOfValue = ADAttribute.ExpectedValueType.StringValue Then
+            If Attribute.TypeOfValue = ADAttribute.ExpectedValueType.ADObjectNameValue Then
               If CurrentAttributeValue Is Nothing OrElse CurrentAttributeValue.ToString = ATTRIBUTE_NO_VALUE Then
                 AttributesAndValues.Add(Attribute.UniqueID, ATTRIBUTE_NO_VALUE)
               Else
