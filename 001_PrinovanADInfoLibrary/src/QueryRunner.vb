@@ -418,7 +418,7 @@ Public Class QueryRunner
 
           ' Determine if deleted/tombstoned objects should be included in the search
           _Deleted = IncludeDeletedObjects(SelectedQuery.Parameters)
-          Dirsearch.Tombstone = _Deleted
+          If _Deleted Then SetTombstone(Dirsearch)
 
           ' Add the list of LDAP properties to load to the search object
           For Each AttributeToLoad In IncludedAttributes
@@ -436,7 +436,7 @@ Public Class QueryRunner
 
           ' Check the parameters specified by user to see if they can be queried for directly using LDAP queries, build query string at the same time
           ' Start building the LDAP query string
-          Dim QueryStringBuilder As New System.Text.StringBuilder("(&" & Query.GetFilterFromType(SelectedQuery.Type, Dirsearch.Tombstone))
+          Dim QueryStringBuilder As New System.Text.StringBuilder("(&" & Query.GetFilterFromType(SelectedQuery.Type, _Deleted))
           For Each ParameterToTest As QueryParameter In SelectedQuery.Parameters
 
             If Not String.IsNullOrEmpty(ParameterToTest.Attribute.LdapName) Then
@@ -626,8 +626,9 @@ Public Class QueryRunner
           ' Close the LDAP query string
           QueryStringBuilder.Append(")")
 
-          ' Apply the filter to the search
-          Dirsearch.Filter = QueryStringBuilder.ToString
+          ' Apply the filter to the search. A negation written as "(!attr=value)" is put in the
+          ' standard form "(!(attr=value))", which every LDAP client parses.
+          Dirsearch.Filter = System.Text.RegularExpressions.Regex.Replace(QueryStringBuilder.ToString, "\(!(?!\()([^()]*)\)", "(!($1))")
           Log.WriteDebugEntry("Starting search with filter: " & Dirsearch.Filter)
 
           RaiseEvent ProgressUpdated(New QueryProgressUpdatedEventArgs(QueryProgressUpdatedEventArgs.UpdateType.GeneralStatusUpdate, "Querying " & DomainControllerPreferredForReplicatedAttributes))
@@ -3430,6 +3431,14 @@ Public Class QueryRunner
   ''' The presence of an IsDeleted parameter alone turns on tombstone search, whatever its
   ''' operator or value.
   ''' </summary>
+  ''' <summary>
+  ''' Kept out of Run: Mono's DirectorySearcher has no Tombstone property, and a method that
+  ''' mentions it fails as a whole on its first call
+  ''' </summary>
+  Private Shared Sub SetTombstone(ByVal Searcher As DirectorySearcher)
+    Searcher.Tombstone = True
+  End Sub
+
   Private Function IncludeDeletedObjects(ByVal QueryParamList As List(Of QueryParameter)) As Boolean
 
     ' Checks if the user wants to search for deleted objects by looking for an isdeleted param in the list of parameters
@@ -3469,14 +3478,14 @@ Public Class QueryRunner
 
     ' Checks the properties of the included attributes and search parameters to see if the query needs to connect to a global catalog server
     For Each AttributeInList In QueryParamList
-      If Not AttributeInList.Attribute.RequiresGC Then
+      If AttributeInList.Attribute.RequiresGC Then
         Return True
       End If
     Next
 
     ' Loop through included attributes too in case parameters do not include them
     For Each IncludedAttribute In IncludedAttributesList
-      If Not IncludedAttribute.RequiresGC Then
+      If IncludedAttribute.RequiresGC Then
         Return True
       End If
     Next
