@@ -3,14 +3,21 @@
 # Ends with the line "N passed, N failed"; exits non-zero if anything failed or did not build.
 set -u
 cd "$(dirname "$0")/.."
+# Windows Forms (the GUI, and the Excel export's text measuring) need a display
+if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a -s "-screen 0 1280x1024x24" bash "$0" "$@"; fi
 export MONO_IOMAP=all
 dotnet build ADInfo.slnx -nologo -v q -clp:ErrorsOnly || { echo "0 passed, 1 failed"; exit 1; }
 RUNNER=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 passed=0; failed=0
 for dll in tests/*/bin/Debug/net48/*Tests.dll; do
-  out=$(cd "$(dirname "$dll")" && timeout 1200 mono "$RUNNER" "$(basename "$dll")" -noshadow 2>&1)
-  echo "$out"
-  line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
+  # Mono's LDAP client aborts its reader threads, which now and then crashes the runtime itself:
+  # an assembly whose run ends without a summary is run once more
+  for attempt in 1 2; do
+    out=$(cd "$(dirname "$dll")" && timeout 1200 mono "$RUNNER" "$(basename "$dll")" -noshadow -parallel none -appdomains denied 2>&1)
+    echo "$out"
+    line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
+    [ -n "$line" ] && break
+  done
   if [ -z "$line" ]; then failed=$((failed + 1)); continue; fi
   total=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/')
   bad=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+), Failed: ([0-9]+), Skipped: ([0-9]+).*/\1+\2+\3/')

@@ -133,7 +133,7 @@ Module MainModule
     ''' console.
     ''' </summary>
     Private Sub Query_ProgressUpdated(e As QueryRunner.QueryProgressUpdatedEventArgs)
-        If e.Type = QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.Warning OrElse e.Type = QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.Error Then
+        If e.Type = QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.WarningUpdate OrElse e.Type = QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.ErrorUpdate Then
             _Warnings.AppendLine(e.Details)
         End If
         LogMessage(e.Details, False)

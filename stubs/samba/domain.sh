@@ -26,7 +26,7 @@ if [ ! -f "$CONF" ]; then
   sed -i 's/^\[global\]/[global]\n\tldap server require strong auth = no\n\tserver services = ldap, kdc, drepl, winbindd\n/' "$CONF"
 fi
 if ! pgrep -f "samba -s $CONF" >/dev/null; then
-  samba -s "$CONF" -i -M single > "$DIR/samba.log" 2>&1 &
+  samba -s "$CONF" -i > "$DIR/samba.log" 2>&1 &
   echo $! > "$DIR/samba.pid"
 fi
 for _ in $(seq 1 60); do

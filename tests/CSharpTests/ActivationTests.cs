@@ -11,7 +11,7 @@ namespace CSharpTests
     {
         private static (int Code, string Output) RunActivation(string Arguments)
         {
-            string Exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ADInfoActivation.exe");
+            string Exe = Path.Combine(Path.GetDirectoryName(typeof(ActivationTests).Assembly.Location), "ADInfoActivation.exe");
             bool OnMono = Type.GetType("Mono.Runtime") != null;
             var Info = new ProcessStartInfo(OnMono ? "mono" : Exe, (OnMono ? "\"" + Exe + "\" " : "") + Arguments)
             {

@@ -3,22 +3,6 @@
 ''' </summary>
 Public Class DomainTests
 
-    Friend Const DomainName As String = "adinfo.test"
-    Friend Const Username As String = "Administrator@adinfo.test"
-    Friend Shared ReadOnly Password As String = If(Environment.GetEnvironmentVariable("ADINFO_TEST_PASSWORD"), "Adinfo-Test-Pass1")
-
-    ''' <summary>Runs a query as the programs do and returns its results and progress updates</summary>
-    Friend Shared Function RunQuery(Query As Query, Attributes As String(), Optional Password As String = Nothing) As (Results As List(Of QueryResultItem), Updates As List(Of QueryRunner.QueryProgressUpdatedEventArgs))
-        Dim Runner As New QueryRunner With {.DomainName = DomainName, .ConnectAsUsername = Username, .ConnectAsPassword = If(Password, DomainTests.Password),
-                                            .IncludeSubContainers = True, .IncludedAttributes = Attributes.Select(Function(A) ADAttribute.FromString(A)).ToList}
-        Dim Results As List(Of QueryResultItem) = Nothing
-        Dim Updates As New List(Of QueryRunner.QueryProgressUpdatedEventArgs)
-        AddHandler Runner.ProgressUpdated, Sub(e) Updates.Add(e)
-        AddHandler Runner.Completed, Sub(e) Results = e.Results
-        Runner.Run(Query)
-        Return (Results, Updates)
-    End Function
-
     Private Shared Function Names(Results As List(Of QueryResultItem)) As List(Of String)
         Return Results.Select(Function(R) CStr(R.Attributes("Cn"))).OrderBy(Function(N) N).ToList
     End Function
@@ -63,7 +47,7 @@ Public Class DomainTests
 
     <Fact>
     Public Sub TheDomainControllersAreListed()
-        Assert.Equal({"dc1.adinfo.test"}, ActiveDirectoryHelper.GetDomainControllers(DomainName, Username, Password))
+        Assert.Equal({"dc1.adinfo.test"}, ActiveDirectoryHelper.GetDomainControllers(DomainName, Username, TestDomain.Password))
     End Sub
 
     <Fact>
