@@ -122,8 +122,8 @@ Public Class AddParameterDialog
         pDiag.MainImage.Image = Helper.getImageFromObjectType(Me._SelectedObjectType)
 
         ' An empty value is only allowed with the exists and not-exists operators.
-        pDiag.AllowNoValue = (createdOperator.OperatorType = QueryParameterOperator.ParameterOperator.OperatorExists _
-                                                                Or createdOperator.OperatorType = QueryParameterOperator.ParameterOperator.OperatorNotExists)
+        pDiag.AllowNoValue = (createdOperator.OperatorType = QueryParameterOperator.ParameterOperator.DoesNotEqual _
+                                                                Or createdOperator.OperatorType = QueryParameterOperator.ParameterOperator.Equals)
 
         If pDiag.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Me._ParamValue = pDiag.SpecifiedValue
@@ -140,7 +140,7 @@ Public Class AddParameterDialog
                 Me._RelativeDirection = pDiag.RelativeDirection
                 Try
                     ' The last argument is True only for the within and not-within operators.
-                    ValueBox.Text = GetValueDisplayName(pDiag.SpecifiedValue, attribute.TypeOfValue, attribute.Type = ADAttribute.AttributeType.NonMandatoryExtendedBoolValue, Helper.ShowFullDNs, Me._RelativeDays, Me._RelativeDirection, createdOperator.OperatorType = QueryParameterOperator.ParameterOperator.OperatorWithin OrElse createdOperator.OperatorType = QueryParameterOperator.ParameterOperator.OperatorNotWithin)
+                    ValueBox.Text = GetValueDisplayName(pDiag.SpecifiedValue, attribute.TypeOfValue, attribute.Type = ADAttribute.AttributeType.GroupType, Helper.ShowFullDNs, Me._RelativeDays, Me._RelativeDirection, createdOperator.OperatorType = QueryParameterOperator.ParameterOperator.ShorterThan OrElse createdOperator.OperatorType = QueryParameterOperator.ParameterOperator.LongerThan)
                 Catch ex As Exception
                     MessageBox.Show("Error generating display text for the specified value: " + ex.Message, "Error Generating Display String", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try

@@ -71,20 +71,20 @@ Public Class CustomAttributeDialog
                 ' The label shows the inverse, so MultiValue = False displays "True".
                 SingleValueLbl.Text = (Not AttributeDetails.MultiValue).ToString
                 Select Case AttributeDetails.TypeOfValue
-                    Case ADAttribute.ExpectedValueType.ADObject
+                    Case ADAttribute.ExpectedValueType.ADObjectNameValue
                         TypeLbl.Text = "Active Directory Object Path"
-                    Case ADAttribute.ExpectedValueType.Bool
+                    Case ADAttribute.ExpectedValueType.BooleanValue
                         TypeLbl.Text = "True/False"
-                    Case ADAttribute.ExpectedValueType.Int
+                    Case ADAttribute.ExpectedValueType.IntegerValue
                         TypeLbl.Text = "Numeric"
-                    Case ADAttribute.ExpectedValueType.Long
+                    Case ADAttribute.ExpectedValueType.LargeIntegerValue
                         TypeLbl.Text = "Numeric"
-                    Case ADAttribute.ExpectedValueType.String
+                    Case ADAttribute.ExpectedValueType.PlainStringValue
                         TypeLbl.Text = "Plain Text"
-                    Case ADAttribute.ExpectedValueType.SID
+                    Case ADAttribute.ExpectedValueType.SIDValue
                         TypeLbl.Text = "SID"
                     ' No text is set, so the label keeps whatever it showed before.
-                    Case ADAttribute.ExpectedValueType.None
+                    Case ADAttribute.ExpectedValueType.ByteArrayValue
                 End Select
 
                 SelectedAttribute = AttributeDetails
@@ -111,13 +111,13 @@ Public Class CustomAttributeDialog
 
     Public Sub LoadObjectTypes()
         ' Each Tag holds the ObjectType that OK copies into AppliesToObjectTypes.
-        ObjectTypeListView.Items.Add(New ListViewItem("Computers") With {.Tag = ADInfoLibrary.Query.ObjectType.Computer})
-        ObjectTypeListView.Items.Add(New ListViewItem("Contacts") With {.Tag = ADInfoLibrary.Query.ObjectType.Contact})
-        ObjectTypeListView.Items.Add(New ListViewItem("Containers") With {.Tag = ADInfoLibrary.Query.ObjectType.Container})
-        ObjectTypeListView.Items.Add(New ListViewItem("Groups") With {.Tag = ADInfoLibrary.Query.ObjectType.Group})
-        ObjectTypeListView.Items.Add(New ListViewItem("GPOs") With {.Tag = ADInfoLibrary.Query.ObjectType.GPO})
-        ObjectTypeListView.Items.Add(New ListViewItem("Printers") With {.Tag = ADInfoLibrary.Query.ObjectType.Printer})
-        ObjectTypeListView.Items.Add(New ListViewItem("Users") With {.Tag = ADInfoLibrary.Query.ObjectType.User})
+        ObjectTypeListView.Items.Add(New ListViewItem("Computers") With {.Tag = ADInfoLibrary.Query.ObjectType.Computers})
+        ObjectTypeListView.Items.Add(New ListViewItem("Contacts") With {.Tag = ADInfoLibrary.Query.ObjectType.Contacts})
+        ObjectTypeListView.Items.Add(New ListViewItem("Containers") With {.Tag = ADInfoLibrary.Query.ObjectType.Containers})
+        ObjectTypeListView.Items.Add(New ListViewItem("Groups") With {.Tag = ADInfoLibrary.Query.ObjectType.Groups})
+        ObjectTypeListView.Items.Add(New ListViewItem("GPOs") With {.Tag = ADInfoLibrary.Query.ObjectType.GroupPolicyObjects})
+        ObjectTypeListView.Items.Add(New ListViewItem("Printers") With {.Tag = ADInfoLibrary.Query.ObjectType.Printers})
+        ObjectTypeListView.Items.Add(New ListViewItem("Users") With {.Tag = ADInfoLibrary.Query.ObjectType.Users})
     End Sub
 
     Private Sub CustomAttributeDialog_Load(sender As Object, e As EventArgs) Handles MyBase.Load

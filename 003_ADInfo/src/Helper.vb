@@ -389,7 +389,7 @@ Friend Class Helper
 
             Dim UserLoc = SettingsEditor.UserQueryFileLocations
 
-            For Each Loc In UserLoc
+            For Each Loc As String In UserLoc
                 If Not GpoQueryFileLocations.Contains(Loc, _CaseInsensitiveComparer) Then
                     _UserQueryFileLocations.Add(Loc)
                 End If
@@ -725,19 +725,19 @@ Friend Class Helper
 
     Public Shared Function GetImageFromObjectType(ByVal Type As Query.ObjectType) As Drawing.Image
         Select Case Type
-            Case Query.ObjectType.Computer
+            Case Query.ObjectType.Computers
                 Return My.Resources.monitor_48
-            Case Query.ObjectType.Contact
+            Case Query.ObjectType.Contacts
                 Return My.Resources.account_mail_48
-            Case Query.ObjectType.Container
+            Case Query.ObjectType.Containers
                 Return My.Resources.folder_48
-            Case Query.ObjectType.GPO
+            Case Query.ObjectType.GroupPolicyObjects
                 Return My.Resources.script_48
-            Case Query.ObjectType.Group
+            Case Query.ObjectType.Groups
                 Return My.Resources.group_48
-            Case Query.ObjectType.Printer
+            Case Query.ObjectType.Printers
                 Return My.Resources.printer_48
-            Case Query.ObjectType.User
+            Case Query.ObjectType.Users
                 Return My.Resources.user_48
             Case Else
                 Return Nothing
@@ -748,33 +748,33 @@ Friend Class Helper
         Dim AttributeEntryDialog As BaseAttributeDialog = Nothing
 
         Select Case AttributeExpectedType
-            Case ADAttribute.ExpectedValueType.Object
+            Case ADAttribute.ExpectedValueType.ADObjectNameValue
                 AttributeEntryDialog = New EnterADObjectDialog
 
-                If AttributeRealType = ADAttribute.AttributeType.Member Then
+                If AttributeRealType = ADAttribute.AttributeType.GroupMembers Then
                     CType(AttributeEntryDialog, EnterADObjectDialog).BaseFilter = "(|(objectClass=user)(objectClass=computer)(objectClass=contact)(objectClass=group))"
-                ElseIf AttributeRealType = ADAttribute.AttributeType.MemberOf OrElse
-                        AttributeRealType = ADAttribute.AttributeType.PrimaryGroupID OrElse
-                        AttributeRealType = ADAttribute.AttributeType.RestrictedServersList OrElse
-                        AttributeRealType = ADAttribute.AttributeType.None Then
-                    CType(AttributeEntryDialog, EnterADObjectDialog).BaseFilter = Query.GetFilterFromType(Query.ObjectType.Group, False)
-                ElseIf AttributeRealType = ADAttribute.AttributeType.ProxyAddress Then
+                ElseIf AttributeRealType = ADAttribute.AttributeType.DirectGroupMembership OrElse
+                        AttributeRealType = ADAttribute.AttributeType.PrimaryGroup OrElse
+                        AttributeRealType = ADAttribute.AttributeType.IndirectGroupMembership OrElse
+                        AttributeRealType = ADAttribute.AttributeType.AllGroupMembership Then
+                    CType(AttributeEntryDialog, EnterADObjectDialog).BaseFilter = Query.GetFilterFromType(Query.ObjectType.Groups, False)
+                ElseIf AttributeRealType = ADAttribute.AttributeType.ExchangeForwardTo Then
                     CType(AttributeEntryDialog, EnterADObjectDialog).BaseFilter = "(&(|(objectClass=user)(objectClass=contact)(objectClass=group))(proxyAddresses=*)(!showInAdvancedViewOnly=TRUE))"
                 ElseIf AttributeRealType = ADAttribute.AttributeType.Manager Then
                     CType(AttributeEntryDialog, EnterADObjectDialog).BaseFilter = "(|(objectClass=user)(objectClass=contact)(objectClass=group)(objectClass=computer))"
-                ElseIf AttributeRealType = ADAttribute.AttributeType.Owner Then
+                ElseIf AttributeRealType = ADAttribute.AttributeType.ManagedObjects Then
                     CType(AttributeEntryDialog, EnterADObjectDialog).BaseFilter = "(|(objectClass=user)(objectClass=contact)(objectClass=group))"
                 Else
                     CType(AttributeEntryDialog, EnterADObjectDialog).BaseFilter = "(objectClass=*)"
                 End If
-            Case ADAttribute.ExpectedValueType.Boolean
+            Case ADAttribute.ExpectedValueType.BooleanValue
                 AttributeEntryDialog = New EnterBooleanDialog
 
                 If AttributeRealType = ADAttribute.AttributeType.GroupType Then
                     CType(AttributeEntryDialog, EnterBooleanDialog).TrueRadio.Text = "Security Group"
                     CType(AttributeEntryDialog, EnterBooleanDialog).FalseRadio.Text = "Distribution Group"
                 End If
-            Case ADAttribute.ExpectedValueType.Container
+            Case ADAttribute.ExpectedValueType.ContainerValue
                 AttributeEntryDialog = New EnterContainerDialog
 
                 Try
@@ -782,15 +782,15 @@ Friend Class Helper
                 Catch ex As Exception
                     Log.WriteDebugEntry("Error getting OU icon: " & ex.Message)
                 End Try
-            Case ADAttribute.ExpectedValueType.DateTime
+            Case ADAttribute.ExpectedValueType.DateValue
                 AttributeEntryDialog = New EnterDateDialog
-            Case ADAttribute.ExpectedValueType.DriveLetter
+            Case ADAttribute.ExpectedValueType.DriveLetterValue
                 AttributeEntryDialog = New EnterDriveLetterDialog
                 CType(AttributeEntryDialog, EnterDriveLetterDialog).DriveBox.SelectedIndex = 0
-            Case ADAttribute.ExpectedValueType.GroupScope
+            Case ADAttribute.ExpectedValueType.GroupScopeValue
                 AttributeEntryDialog = New EnterGroupScopeDialog
-            Case ADAttribute.ExpectedValueType.RealString, ADAttribute.ExpectedValueType.PostalCode, ADAttribute.ExpectedValueType.TelephoneNumber
-                If SelectedOperator = QueryParameterOperator.ParameterOperator.HasTextLength OrElse SelectedOperator = QueryParameterOperator.ParameterOperator.DoesNotHaveTextLength Then
+            Case ADAttribute.ExpectedValueType.PlainStringValue, ADAttribute.ExpectedValueType.SIDValue, ADAttribute.ExpectedValueType.ByteArrayValue
+                If SelectedOperator = QueryParameterOperator.ParameterOperator.ShorterThan OrElse SelectedOperator = QueryParameterOperator.ParameterOperator.LongerThan Then
                     AttributeEntryDialog = New EnterTextLengthDialog
                 Else
                     If AttributeRealType = ADAttribute.AttributeType.ManagedObjects Then
@@ -799,13 +799,13 @@ Friend Class Helper
                         AttributeEntryDialog = New EnterPlainStringDialog
                     End If
                 End If
-            Case ADAttribute.ExpectedValueType.Integer
+            Case ADAttribute.ExpectedValueType.IntegerValue
                 AttributeEntryDialog = New EnterIntegerDialog
-            Case ADAttribute.ExpectedValueType.LargeInteger
+            Case ADAttribute.ExpectedValueType.LargeIntegerValue
                 AttributeEntryDialog = New EnterIntegerDialog With {.IsLargeInteger = True}
-            Case ADAttribute.ExpectedValueType.GPOState
+            Case ADAttribute.ExpectedValueType.GpoStatusValue
                 AttributeEntryDialog = New EnterGpoStateDialog
-            Case ADAttribute.ExpectedValueType.DialIn
+            Case ADAttribute.ExpectedValueType.DialInValue
                 AttributeEntryDialog = New EnterDialInDialog
         End Select
 

@@ -297,9 +297,9 @@ Partial Public Class MainForm
                 QueryEntryDialog.ConnectAsPassword = QueryExecutor.ConnectAsPassword
                 ' An empty answer is allowed only for the two "no value" style operators.
                 QueryEntryDialog.AllowNoValue = Param.SpecifiedOperator.OperatorType _
-                                                = QueryParameterOperator.ParameterOperator.DoesNotMatchAnyValue _
+                                                = QueryParameterOperator.ParameterOperator.Equals _
                                                 Or Param.SpecifiedOperator.OperatorType _
-                                                = QueryParameterOperator.ParameterOperator.DoesMatchNoValues
+                                                = QueryParameterOperator.ParameterOperator.DoesNotEqual
                 QueryEntryDialog.MainImage.Image = Helper.GetImageFromObjectType(SelectedQuery.Type)
                 ' The placeholder text is removed from the description. For a User query this
                 ' reads "Find Users where <description>:".

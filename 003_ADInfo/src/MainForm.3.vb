@@ -151,31 +151,31 @@ Partial Public Class MainForm
             Else
 
                 Select Case loadedQuery.Type
-                    Case Query.ObjectType.Computer
+                    Case Query.ObjectType.Computers
 
                         ComputerListView.Items.Add(New ListViewItem(loadedQuery.Name, loadedQuery.IconIndex) With {.Tag = loadedQuery})
 
-                    Case Query.ObjectType.Contact
+                    Case Query.ObjectType.Contacts
 
                         ContactsListView.Items.Add(New ListViewItem(loadedQuery.Name, loadedQuery.IconIndex) With {.Tag = loadedQuery})
 
-                    Case Query.ObjectType.OrganizationalUnit
+                    Case Query.ObjectType.Containers
 
                         ContainersListView.Items.Add(New ListViewItem(loadedQuery.Name, loadedQuery.IconIndex) With {.Tag = loadedQuery})
 
-                    Case Query.ObjectType.GroupPolicy
+                    Case Query.ObjectType.GroupPolicyObjects
 
                         GroupPolicyListView.Items.Add(New ListViewItem(loadedQuery.Name, loadedQuery.IconIndex) With {.Tag = loadedQuery})
 
-                    Case Query.ObjectType.Group
+                    Case Query.ObjectType.Groups
 
                         GroupsListView.Items.Add(New ListViewItem(loadedQuery.Name, loadedQuery.IconIndex) With {.Tag = loadedQuery})
 
-                    Case Query.ObjectType.Printer
+                    Case Query.ObjectType.Printers
 
                         PrintersListView.Items.Add(New ListViewItem(loadedQuery.Name, loadedQuery.IconIndex) With {.Tag = loadedQuery})
 
-                    Case Query.ObjectType.User
+                    Case Query.ObjectType.Users
 
                         UsersListView.Items.Add(New ListViewItem(loadedQuery.Name, loadedQuery.IconIndex) With {.Tag = loadedQuery})
 

@@ -41,9 +41,9 @@ Partial Public Class MainForm
                     ' A user location matching the default path, ignoring case, is shown as the
                     ' editable default entry with the default path's own spelling.
                     If String.Compare(L, Helper.DefaultUserQueryFilePath, True) = 0 Then
-                        OpsForm.QueryLocationsListBox.Items.Add(New QueryFileLocation(Helper.DefaultUserQueryFilePath, QueryFileLocation.LocationType.EditableDefaultLocation))
+                        OpsForm.QueryLocationsListBox.Items.Add(New QueryFileLocation(Helper.DefaultUserQueryFilePath, QueryFileLocation.LocationType.UserLocation Or QueryFileLocation.LocationType.DefaultLocation))
                     Else
-                        OpsForm.QueryLocationsListBox.Items.Add(New QueryFileLocation(L, QueryFileLocation.LocationType.EditableLocation))
+                        OpsForm.QueryLocationsListBox.Items.Add(New QueryFileLocation(L, QueryFileLocation.LocationType.UserLocation))
                     End If
                 Next
 
@@ -51,9 +51,9 @@ Partial Public Class MainForm
                     ' A policy location matching the default path is shown as the locked default
                     ' instead.
                     If String.Compare(L, Helper.DefaultUserQueryFilePath, True) = 0 Then
-                        OpsForm.QueryLocationsListBox.Items.Add(New QueryFileLocation(Helper.DefaultUserQueryFilePath, QueryFileLocation.LocationType.LockedDefaultLocation))
+                        OpsForm.QueryLocationsListBox.Items.Add(New QueryFileLocation(Helper.DefaultUserQueryFilePath, QueryFileLocation.LocationType.GpoLocation Or QueryFileLocation.LocationType.DefaultLocation))
                     Else
-                        OpsForm.QueryLocationsListBox.Items.Add(New QueryFileLocation(L, QueryFileLocation.LocationType.LockedLocation))
+                        OpsForm.QueryLocationsListBox.Items.Add(New QueryFileLocation(L, QueryFileLocation.LocationType.GpoLocation))
                     End If
 
                 Next
@@ -76,12 +76,12 @@ Partial Public Class MainForm
 
                     A.LdapName = ad.LdapName
                     A.AppliesToObjectTypes.AddRange(ad.AppliesToObjectTypes)
-                    A.Category = ADAttribute.AttributeCategory.CustomAttribute
+                    A.Category = ADAttribute.AttributeCategory.Custom
                     A.DisplayName = ad.DisplayName
                     A.MultiValue = ad.MultiValue
                     A.PlainLdapStringAllowed = ad.PlainLdapStringAllowed
                     A.SingleDC = ad.SingleDC
-                    A.Type = ADAttribute.AttributeType.CustomAttribute
+                    A.Type = ADAttribute.AttributeType.Custom
                     A.TypeOfValue = ad.TypeOfValue
                     A.UniqueID = ad.UniqueID
                     A.ValidOperators = ad.ValidOperators
@@ -243,7 +243,7 @@ Partial Public Class MainForm
                         ' Only items whose Type includes the UserConfigurable bit are written
                         ' back. Any item without that bit is never saved to
                         ' UserQueryFileLocations.
-                        If (LI.Type And QueryFileLocation.LocationType.UserConfigurable) <> 0 Then
+                        If (LI.Type And QueryFileLocation.LocationType.UserLocation) <> 0 Then
                             NewUserLocations.Add(LI.Path)
                         End If
 

@@ -263,19 +263,19 @@ Partial Public Class MainForm
             ' The target list is picked from the query's object type, so the item returns to the
             ' tab it was removed from.
             Select Case DirectCast(_HiddenQueryList(i).Tag, Query).Type
-                Case Query.ObjectType.Computer
+                Case Query.ObjectType.Computers
                     ComputerListView.Items.Add(_HiddenQueryList(i))
-                Case Query.ObjectType.Contact
+                Case Query.ObjectType.Contacts
                     ContactsListView.Items.Add(_HiddenQueryList(i))
-                Case Query.ObjectType.Container
+                Case Query.ObjectType.Containers
                     ContainersListView.Items.Add(_HiddenQueryList(i))
-                Case Query.ObjectType.GroupPolicy
+                Case Query.ObjectType.GroupPolicyObjects
                     GroupPolicyListView.Items.Add(_HiddenQueryList(i))
-                Case Query.ObjectType.Group
+                Case Query.ObjectType.Groups
                     GroupsListView.Items.Add(_HiddenQueryList(i))
-                Case Query.ObjectType.Printer
+                Case Query.ObjectType.Printers
                     PrintersListView.Items.Add(_HiddenQueryList(i))
-                Case Query.ObjectType.User
+                Case Query.ObjectType.Users
                     UsersListView.Items.Add(_HiddenQueryList(i))
             End Select
             _HiddenQueryList.RemoveAt(i)

@@ -33,7 +33,7 @@ Public Class OptionsForm
         ' duplicates.
         If PathBox.TextLength > 0 Then
             ' Added locations are always of type User, which is the only type RemoveBtn accepts.
-            QueryLocationsListBox.Items.Add(New QueryFileLocation(PathBox.Text, QueryFileLocation.LocationType.User))
+            QueryLocationsListBox.Items.Add(New QueryFileLocation(PathBox.Text, QueryFileLocation.LocationType.UserLocation))
             PathBox.Clear()
         End If
     End Sub
@@ -44,7 +44,7 @@ Public Class OptionsForm
 
         ' Equality, not a flag test. A User location that also carries DefaultUserLocation no
         ' longer equals User, so the current default cannot be removed.
-        If CType(QueryLocationsListBox.SelectedItem, QueryFileLocation).Type <> QueryFileLocation.LocationType.User Then
+        If CType(QueryLocationsListBox.SelectedItem, QueryFileLocation).Type <> QueryFileLocation.LocationType.UserLocation Then
             MessageBox.Show("This query file location cannot be removed as it is either your default location, a built in location, or has been specified via Group Policy", "Location Cannot Be Removed", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         Else
@@ -155,24 +155,24 @@ Public Class OptionsForm
 
         Dim queryLocation As QueryFileLocation = DirectCast(QueryLocationsListBox.SelectedItem, QueryFileLocation)
 
-        If queryLocation.Type = QueryFileLocation.LocationType.BuiltIn Then
+        If queryLocation.Type = QueryFileLocation.LocationType.ProgramLocation Then
             MessageBox.Show("This is a built in location and cannot be used as the default location", "Invalid Default Location", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
         ' VB treats a non-zero flag test as True. If the item is already the default, there is
         ' nothing to do.
-        If queryLocation.Type And QueryFileLocation.LocationType.DefaultUserLocation Then Exit Sub
+        If queryLocation.Type And QueryFileLocation.LocationType.DefaultLocation Then Exit Sub
 
         'Unset other default locations
         For i As Integer = QueryLocationsListBox.Items.Count - 1 To 0 Step -1
-            If CType(QueryLocationsListBox.Items.Item(i), QueryFileLocation).Type And QueryFileLocation.LocationType.DefaultUserLocation Then
+            If CType(QueryLocationsListBox.Items.Item(i), QueryFileLocation).Type And QueryFileLocation.LocationType.DefaultLocation Then
                 Dim TempLocation As QueryFileLocation = CType(QueryLocationsListBox.Items.Item(i), QueryFileLocation)
                 ' The list is Sorted, so a re-added item takes its sorted position rather than
                 ' index i.
                 QueryLocationsListBox.Items.RemoveAt(i)
                 'Need to add to list wth new value as you cannot modify items
-                QueryLocationsListBox.Items.Add(New QueryFileLocation(TempLocation.Path, TempLocation.Type And Not QueryFileLocation.LocationType.DefaultUserLocation))
+                QueryLocationsListBox.Items.Add(New QueryFileLocation(TempLocation.Path, TempLocation.Type And Not QueryFileLocation.LocationType.DefaultLocation))
             End If
         Next
 
@@ -182,7 +182,7 @@ Public Class OptionsForm
             If CType(QueryLocationsListBox.Items.Item(i), QueryFileLocation).Path = queryLocation.Path Then
                 QueryLocationsListBox.Items.RemoveAt(QueryLocationsListBox.SelectedIndex)
                 ' The old flags are kept. For example, User becomes User Or DefaultUserLocation.
-                QueryLocationsListBox.Items.Add(New QueryFileLocation(queryLocation.Path, queryLocation.Type Or QueryFileLocation.LocationType.DefaultUserLocation))
+                QueryLocationsListBox.Items.Add(New QueryFileLocation(queryLocation.Path, queryLocation.Type Or QueryFileLocation.LocationType.DefaultLocation))
                 Exit Sub
             End If
         Next
@@ -423,19 +423,19 @@ Public Class OptionsForm
 
             'Attribute type
             Select Case attribute.TypeOfValue
-                Case ADAttribute.ExpectedValueType.ObjectPath
+                Case ADAttribute.ExpectedValueType.ADObjectNameValue
                     addAttributesDialog.TypeLbl.Text = "Active Directory Object Path"
-                Case ADAttribute.ExpectedValueType.TrueFalse
+                Case ADAttribute.ExpectedValueType.BooleanValue
                     addAttributesDialog.TypeLbl.Text = "True/False"
                 ' DateTime values are also labelled Numeric.
-                Case ADAttribute.ExpectedValueType.DateTime, ADAttribute.ExpectedValueType.NumericInt
+                Case ADAttribute.ExpectedValueType.DateValue, ADAttribute.ExpectedValueType.IntegerValue
                     addAttributesDialog.TypeLbl.Text = "Numeric"
-                Case ADAttribute.ExpectedValueType.PlainText
+                Case ADAttribute.ExpectedValueType.PlainStringValue
                     addAttributesDialog.TypeLbl.Text = "Plain Text"
-                Case ADAttribute.ExpectedValueType.SID
+                Case ADAttribute.ExpectedValueType.SIDValue
                     addAttributesDialog.TypeLbl.Text = "SID"
                 ' No text is set for this type, so TypeLbl keeps the dialog's own value.
-                Case ADAttribute.ExpectedValueType.DNWithBinaryValue
+                Case ADAttribute.ExpectedValueType.ByteArrayValue
             End Select
 
             addAttributesDialog.SelectedAttribute = attribute

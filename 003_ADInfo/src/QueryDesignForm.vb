@@ -275,7 +275,7 @@ Public Class QueryDesignForm
         End If
 
         'Load Types into the drop down list
-        TypeCbo.Items.AddRange(New Object() {New ObjectTypeAndString(Query.ObjectType.User), New ObjectTypeAndString(Query.ObjectType.Group), New ObjectTypeAndString(Query.ObjectType.Computer), New ObjectTypeAndString(Query.ObjectType.AnyObject), New ObjectTypeAndString(Query.ObjectType.OrganizationalUnit), New ObjectTypeAndString(Query.ObjectType.GPO), New ObjectTypeAndString(Query.ObjectType.Contact)})
+        TypeCbo.Items.AddRange(New Object() {New ObjectTypeAndString(Query.ObjectType.Users), New ObjectTypeAndString(Query.ObjectType.Groups), New ObjectTypeAndString(Query.ObjectType.Computers), New ObjectTypeAndString(Query.ObjectType.Printers), New ObjectTypeAndString(Query.ObjectType.Containers), New ObjectTypeAndString(Query.ObjectType.GroupPolicyObjects), New ObjectTypeAndString(Query.ObjectType.Contacts)})
 
         'Select the correct type
         For i As Integer = 0 To TypeCbo.Items.Count - 1

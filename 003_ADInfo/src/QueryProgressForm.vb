@@ -63,11 +63,11 @@ Public Class QueryProgressForm
 
         ' Update types not listed here get a row without an icon.
         Select Case Update.Type
-            Case QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.ErrorLogEntry
+            Case QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.ErrorUpdate
                 ProgressDGV.Rows(ProgressDGV.RowCount - 1).Cells("IconCol").Value = My.Resources.hijack_16
-            Case QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.EmptyQueryWarning
+            Case QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.WarningUpdate
                 ProgressDGV.Rows(ProgressDGV.RowCount - 1).Cells("IconCol").Value = My.Resources.close_16
-            Case QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.FriendlyNameError
+            Case QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.FinishedUpdate
                 ProgressDGV.Rows(ProgressDGV.RowCount - 1).Cells("IconCol").Value = My.Resources.organigram_info_16
         End Select
     End Sub
@@ -164,7 +164,7 @@ Public Class QueryProgressForm
             ' This placeholder appears only when no update reached the log grid.
             If ProgressDGV.RowCount = 0 Then
                 ProgressDGV.Rows.Add()
-                ProgressDGV.Rows(0).Cells("TypeCol").Value = QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.Information
+                ProgressDGV.Rows(0).Cells("TypeCol").Value = QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.InfoUpdate
                 ProgressDGV.Rows(0).Cells("IconCol").Value = My.Resources.info_16
                 ProgressDGV.Rows(0).Cells("UpdateCol").Value = "No errors or warnings encountered."
             End If
@@ -184,9 +184,9 @@ Public Class QueryProgressForm
         Else
             ' Information and CurrentlyPerformingQuery update only the labels. Every other type
             ' becomes a log row.
-            If Args.Type = QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.Information Then
+            If Args.Type = QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.InfoUpdate Then
                 StatusLbl.Text = Args.Details
-            ElseIf Args.Type = QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.CurrentlyPerformingQuery Then
+            ElseIf Args.Type = QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.GeneralStatusUpdate Then
                 StatusLbl.Text = Args.Details
                 GeneralStatusLbl.Text = Args.Details
             Else

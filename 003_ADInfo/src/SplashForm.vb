@@ -219,7 +219,7 @@ Public Class SplashForm
     End Sub
 
     Private Sub AdInfoLinkLbl_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles AdInfoLinkLbl.LinkClicked
-        Helper.ShowFullVersionWebPage()
+        Helper.LaunchPurchaseWebPage()
     End Sub
 
 End Class

@@ -55,17 +55,9 @@ Namespace Global.System.DirectoryServices.ActiveDirectory
             Return "DC=" & DnsName.TrimEnd("."c).Replace(".", ",DC=")
         End Function
 
-        ''' <summary>The distinguished name of the configuration partition: the domain's own, or that of the nearest parent domain that holds one</summary>
-        Friend Function ConfigurationDn(Server As String, DomainName As String) As String
-            Dim Labels As String() = DomainName.TrimEnd("."c).Split("."c)
-            For I As Integer = 0 To Labels.Length - 2
-                Dim Candidate As String = "CN=Configuration," & ToDn(String.Join(".", Labels, I, Labels.Length - I))
-                Try
-                    If Find(Server, Candidate, "(objectClass=*)", "distinguishedName", SearchScope.Base).Count > 0 Then Return Candidate
-                Catch ex As DirectoryServicesCOMException
-                End Try
-            Next
-            Throw New ActiveDirectoryObjectNotFoundException("The configuration partition of " & DomainName & " could not be found")
+        ''' <summary>An attribute of the server's RootDSE (read with an empty base DN, which binds with the context's credentials)</summary>
+        Friend Function RootDse(Server As String, Attribute As String) As String
+            Return Find(Server, Nothing, "(objectClass=*)", Attribute, SearchScope.Base)(0)
         End Function
 
         ''' <summary>The DNS host names of the servers whose nTDSDSA objects match the filter (all DCs, or global catalogs)</summary>
@@ -139,7 +131,7 @@ Namespace Global.System.DirectoryServices.ActiveDirectory
             If String.IsNullOrEmpty(Context.Name) Then Return GetCurrentDomain()
             Dim DomainName As String = Context.Name.TrimEnd("."c)
             Try
-                Context.Find(DomainName, DirectoryContext.ToDn(DomainName), "(objectClass=domain)", "distinguishedName", SearchScope.Base)
+                Context.RootDse(DomainName, "defaultNamingContext")
             Catch ex As Exception
                 Throw New ActiveDirectoryObjectNotFoundException("The specified domain does not exist or cannot be contacted (" & ex.Message & ")")
             End Try
@@ -155,8 +147,8 @@ Namespace Global.System.DirectoryServices.ActiveDirectory
 
         Public ReadOnly Property Forest As Forest
             Get
-                Dim ConfigDn As String = _Context.ConfigurationDn(Name, Name)
-                Return New Forest(New DirectoryContext(DirectoryContextType.Forest, ConfigDn.Substring(17).Replace(",DC=", ".").Substring(3), _Context.UserName, _Context.Password))
+                Dim RootDn As String = _Context.RootDse(Name, "rootDomainNamingContext")
+                Return New Forest(New DirectoryContext(DirectoryContextType.Forest, RootDn.Substring(3).Replace(",DC=", "."), _Context.UserName, _Context.Password))
             End Get
         End Property
 
@@ -164,7 +156,7 @@ Namespace Global.System.DirectoryServices.ActiveDirectory
             Get
                 Dim DomainDn As String = DirectoryContext.ToDn(Name)
                 Dim Dcs As New List(Of DomainController)
-                Using Searcher As New DirectorySearcher(_Context.Entry(Name, "CN=Sites," & _Context.ConfigurationDn(Name, Name)), "(&(objectClass=server)(dNSHostName=*))", {"dNSHostName", "serverReference"})
+                Using Searcher As New DirectorySearcher(_Context.Entry(Name, "CN=Sites," & _Context.RootDse(Name, "configurationNamingContext")), "(&(objectClass=server)(dNSHostName=*))", {"dNSHostName", "serverReference"})
                     For Each Server As SearchResult In Searcher.FindAll
                         If Server.Properties.Contains("serverReference") AndAlso CStr(Server.Properties("serverReference")(0)).EndsWith(DomainDn, StringComparison.OrdinalIgnoreCase) Then
                             Dcs.Add(New DomainController(CStr(Server.Properties("dNSHostName")(0))))

@@ -19,6 +19,11 @@ Partial Friend Class MyApplication
     End Sub
 
     <Global.System.Diagnostics.DebuggerStepThrough()>
+    Protected Overrides Sub OnCreateSplashScreen()
+        Me.SplashScreen = Global.ADInfo.SplashForm
+    End Sub
+
+    <Global.System.Diagnostics.DebuggerStepThrough()>
     Protected Overrides Function OnInitialize(ByVal commandLineArgs As Global.System.Collections.ObjectModel.ReadOnlyCollection(Of String)) As Boolean
         Me.MinimumSplashScreenDisplayTime = 0
         Return MyBase.OnInitialize(commandLineArgs)
@@ -29,11 +34,11 @@ Partial Friend Class MyApplication
     ''' exit.
     ''' </summary>
     Private Sub MyApplication_Shutdown(sender As Object, e As EventArgs) Handles Me.Shutdown
-        Log.WriteDebugEntry("Application exiting gracefully")
+        Prinovan.ADInfoLibrary.Log.WriteDebugEntry("Application exiting gracefully")
     End Sub
 
     Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
-        Log.WriteDebugEntry("========CRITICAL ERROR ENCOUNTERED========" & vbCrLf _
+        Prinovan.ADInfoLibrary.Log.WriteDebugEntry("========CRITICAL ERROR ENCOUNTERED========" & vbCrLf _
             & "EXCEPTION: " & e.Exception.ToString())
         ' The application still exits once this box is closed, because e.ExitApplication is left
         ' at its default of True.
