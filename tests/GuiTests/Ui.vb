@@ -91,4 +91,17 @@ Public Module Ui
         Return Errors
     End Function
 
+    ''' <summary>Runs the built-in query for all users, keeping the attributes the window offers</summary>
+    Public Sub RunAllUsers(Main As MainForm)
+        SelectQuery(Main, Main.UsersListView, "All users")
+        Answering(Sub() Main.RunQueryBtn.PerformClick(), Ok, Sub(Progress) CloseWhenFinished(Progress))
+    End Sub
+
+    ''' <summary>A new empty folder under the temporary folder</summary>
+    Public Function NewFolder() As String
+        Dim Folder = Path.Combine(Path.GetTempPath, "GuiTests" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Folder)
+        Return Folder
+    End Function
+
 End Module
