@@ -9,6 +9,7 @@ Public Module Ui
         Dim Titles As New List(Of String)
         Dim Pending As New Queue(Of Action(Of Form))(Answers)
         Dim Seen As New HashSet(Of Form)
+        Dim Failures As New List(Of Exception)
         Dim Ticker As New Timer With {.Interval = 100}
         AddHandler Ticker.Tick, Sub()
                                     For Each Window In Application.OpenForms.Cast(Of Form).Reverse.ToList
@@ -17,7 +18,14 @@ Public Module Ui
                                             ' Answered after this tick returns, so that the timer goes on ticking while
                                             ' the answer waits in a window that it opens in turn
                                             Dim Answer As Action(Of Form) = If(Pending.Count > 0, Pending.Dequeue(), Sub(W) W.Close())
-                                            Window.BeginInvoke(Sub() Answer(Window))
+                                            Window.BeginInvoke(Sub()
+                                                                   Try
+                                                                       Answer(Window)
+                                                                   Catch ex As Exception
+                                                                       Failures.Add(New Exception("answering """ & Window.Text & """: " & ex.Message, ex))
+                                                                       Window.Close()
+                                                                   End Try
+                                                               End Sub)
                                             Exit For
                                         End If
                                     Next
@@ -28,6 +36,7 @@ Public Module Ui
         Finally
             Ticker.Dispose()
         End Try
+        If Failures.Count > 0 Then Throw New AggregateException(Failures)
         Return Titles
     End Function
 
@@ -41,8 +50,8 @@ Public Module Ui
         Assert.True(Condition(), "timed out waiting")
     End Sub
 
-    ''' <summary>Clicks a window's OK button</summary>
-    Public ReadOnly Ok As Action(Of Form) = Sub(Window) CType(Window.Controls.Find("OKBtn", True).Single, Button).PerformClick()
+    ''' <summary>Clicks a window's OK button (a message box's, or the one named OKBtn)</summary>
+    Public ReadOnly Ok As Action(Of Form) = Sub(Window) CType(If(Window.Controls.Find("OKBtn", True).FirstOrDefault, Window.Controls.OfType(Of Button).First(Function(B) B.Text = "OK")), Button).PerformClick()
 
     ''' <summary>The main window, started as the program starts it, with the domain and credentials of the Samba domain</summary>
     Public Function StartMainForm() As MainForm
@@ -102,6 +111,11 @@ Public Module Ui
         Dim Folder = Path.Combine(Path.GetTempPath, "GuiTests" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(Folder)
         Return Folder
+    End Function
+
+    ''' <summary>Clicks the button with this caption (a message box's Yes, say)</summary>
+    Public Function Click(Caption As String) As Action(Of Form)
+        Return Sub(Window) Window.Controls.OfType(Of Button).First(Function(B) B.Text.Replace("&", "") = Caption).PerformClick()
     End Function
 
 End Module
