@@ -9,13 +9,6 @@ Imports C1.WPF.Excel
 <Collection("Registry")>
 Public Class MainModuleTests
 
-    Private Shared ReadOnly Exe As String = Path.Combine(Path.GetDirectoryName(GetType(MainModuleTests).Assembly.Location), "ADInfoCmd.exe")
-    Private Shared ReadOnly Main As Type = Assembly.LoadFrom(Exe).GetType("ADInfoCmd.MainModule")
-
-    Private Shared Function CallPrivate(Name As String, ParamArray Arguments() As Object) As Object
-        Return Main.GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Arguments)
-    End Function
-
     ''' <summary>Writes a config file as CmdLineConfigForm does</summary>
     Private Shared Function WriteConfig(Folder As String, ExportPath As String, Optional Query As Query = Nothing, Optional EmailPort As Integer = 0) As String
         If Query Is Nothing Then
@@ -39,19 +32,6 @@ Public Class MainModuleTests
         End Using
         Return ConfigPath
     End Function
-
-    ''' <summary>Runs the config from behind the licence check, as Main goes on after it</summary>
-    Private Shared Sub RunBehindLicenceCheck(ConfigPath As String)
-        Main.GetField("_ConfigFilePath", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, ConfigPath)
-        Dim Cmd = CType(CallPrivate("ParseConfigFile"), CommandLineFile)
-        Assert.NotNull(Cmd)
-        Main.GetField("_CmdFile", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Cmd)
-        Dim Runner As New QueryRunner With {.DomainName = Cmd.Domain, .LdapPort = Cmd.LdapPort, .GcPort = Cmd.GcPort, .IncludedAttributes = Cmd.IncludedAttributes,
-                                            .ContainerPath = Cmd.ContainerPath, .IncludeSubContainers = Cmd.IncludeSubContainers, .ConnectAsUsername = Cmd.Username, .ConnectAsPassword = Cmd.Password}
-        AddHandler Runner.ProgressUpdated, Sub(e) CallPrivate("Query_ProgressUpdated", e)
-        AddHandler Runner.Completed, Sub(e) CallPrivate("Query_Completed", e)
-        Runner.Run(Cmd.Query)
-    End Sub
 
     Private Shared Function NewFolder() As String
         Dim Folder = Path.Combine(Path.GetTempPath, "CmdTests" & Guid.NewGuid.ToString("N"))

@@ -118,4 +118,12 @@ Public Module Ui
         Return Sub(Window) Window.Controls.OfType(Of Button).First(Function(B) B.Text.Replace("&", "") = Caption).PerformClick()
     End Function
 
+    ''' <summary>Saves under this path in a Save As window</summary>
+    Public Function SaveAs(FilePath As String) As Action(Of Form)
+        Return Sub(Window)
+                   Window.Controls.OfType(Of ComboBox).First(Function(Box) Box.GetType Is GetType(ComboBox) AndAlso Box.DropDownStyle = ComboBoxStyle.DropDown).Text = FilePath
+                   Click("Save")(Window)
+               End Sub
+    End Function
+
 End Module
