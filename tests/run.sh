@@ -7,13 +7,18 @@ cd "$(dirname "$0")/.."
 if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a -s "-screen 0 1280x1024x24" bash "$0" "$@"; fi
 export MONO_IOMAP=all
 dotnet build ADInfo.slnx -nologo -v q -clp:ErrorsOnly || { echo "0 passed, 1 failed"; exit 1; }
-RUNNER=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+# The runner, with an unhandled exception on a background thread logged instead of ending the run:
+# Mono's LDAP client throws on its reader thread when a connection closes under it
+RUNNER_DIR=$(mktemp -d)
+cp "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/* "$RUNNER_DIR"
+sed -i 's|<runtime>|<runtime><legacyUnhandledExceptionPolicy enabled="1" />|' "$RUNNER_DIR/xunit.console.exe.config"
+RUNNER=$RUNNER_DIR/xunit.console.exe
 passed=0; failed=0
 for dll in tests/*/bin/Debug/net48/*Tests.dll; do
-  # Mono's LDAP client aborts its reader threads, which now and then crashes the runtime itself:
-  # an assembly whose run ends without a summary is run once more
+  # Mono's LDAP client also aborts its reader threads, which now and then crashes the runtime
+  # itself: an assembly whose run ends without a summary is run once more
   for attempt in 1 2; do
-    out=$(cd "$(dirname "$dll")" && timeout 1200 mono "$RUNNER" "$(basename "$dll")" -noshadow -parallel none -appdomains denied 2>&1)
+    out=$(cd "$(dirname "$dll")" && timeout 600 mono "$RUNNER" "$(basename "$dll")" -noshadow -parallel none -appdomains denied 2>&1)
     echo "$out"
     line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
     [ -n "$line" ] && break

@@ -38,7 +38,7 @@ Public Class DownloadUpdateForm
 
                 client.Proxy = Helper.GetProxy()
 
-                client.DownloadFile("http://downloads.example/Software/ADReportingTool/ADInfoInstaller.zip", FileLocation)
+                client.DownloadFile(Helper.LatestVersionDownloadUrl, FileLocation)
 
             End Using
 

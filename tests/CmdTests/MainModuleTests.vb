@@ -87,9 +87,10 @@ Public Class MainModuleTests
     Public Sub TheResultsAreEmailedAsAnAttachment()
         Dim Folder = NewFolder()
         Dim MailDir = Path.Combine(Folder, "mail")
-        Dim Server = StartSmtpServer(8025, MailDir)
+        Dim Port = FreePort()
+        Dim Server = StartSmtpServer(Port, MailDir)
         Try
-            RunBehindLicenceCheck(WriteConfig(Folder, Nothing, EmailPort:=8025))
+            RunBehindLicenceCheck(WriteConfig(Folder, Nothing, EmailPort:=Port))
         Finally
             Server.Kill()
         End Try

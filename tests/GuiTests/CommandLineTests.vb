@@ -9,7 +9,8 @@ Public Class CommandLineTests
         Dim Folder = NewFolder()
         Dim ConfigPath = Path.Combine(Folder, "config.xml")
         Dim MailDir = Path.Combine(Folder, "mail")
-        Dim Server = StartSmtpServer(8026, MailDir)
+        Dim Port = FreePort()
+        Dim Server = StartSmtpServer(Port, MailDir)
         Helper.IsFreeEdition = False
         SettingsEditor.UserCmdPromptShown = True
         Try
@@ -37,7 +38,7 @@ Public Class CommandLineTests
                           Sub(Window)
                               Dim Smtp = CType(Window, EditSmtpDialog)
                               Smtp.ServerBox.Text = "127.0.0.1"
-                              Smtp.PortBox.Text = "8026"
+                              Smtp.PortBox.Text = CStr(Port)
                               Smtp.FromBox.Text = "adinfo@adinfo.test"
                               Smtp.TestBox.Text = "admin@adinfo.test"
                               Smtp.TestBtn.PerformClick()

@@ -35,6 +35,11 @@ Public Module Ui
             Action()
         Finally
             Ticker.Dispose()
+            ' Modal windows are hidden, not disposed, when they close; left to the finalizer, Mono's
+            ' Windows Forms fails on its finalizer thread and ends the process
+            For Each Window In Seen
+                Window.Dispose()
+            Next
         End Try
         If Failures.Count > 0 Then Throw New AggregateException(Failures)
         Return Titles

@@ -31,6 +31,15 @@ Public Module TestDomain
         End Using
     End Function
 
+    ''' <summary>A TCP port on loopback that nothing listens on</summary>
+    Public Function FreePort() As Integer
+        Dim Listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Listener.Start()
+        Dim Port = CType(Listener.LocalEndpoint, Net.IPEndPoint).Port
+        Listener.Stop()
+        Return Port
+    End Function
+
     ''' <summary>Starts an SMTP server on loopback that stores each message it receives in a maildir</summary>
     Public Function StartSmtpServer(Port As Integer, MailDir As String) As Process
         Dim Server = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & Port & " -c aiosmtpd.handlers.Mailbox " & MailDir) With {.UseShellExecute = False})
