@@ -20,7 +20,7 @@ for dll in tests/*/bin/Debug/net48/*Tests.dll; do
   for attempt in 1 2; do
     out=$(cd "$(dirname "$dll")" && timeout 600 mono "$RUNNER" "$(basename "$dll")" -noshadow -parallel none -appdomains denied 2>&1)
     echo "$out"
-    line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
+    line=$(echo "$out" | grep -a -E "Total: [0-9]+" | tail -1)
     [ -n "$line" ] && break
   done
   if [ -z "$line" ]; then failed=$((failed + 1)); continue; fi

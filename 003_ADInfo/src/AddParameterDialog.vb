@@ -121,7 +121,7 @@ Public Class AddParameterDialog
         pDiag.DomainName = ADInfo.Helper.DomainName
         pDiag.MainImage.Image = Helper.getImageFromObjectType(Me._SelectedObjectType)
 
-        ' An empty value is only allowed with the exists and not-exists operators.
+        ' An empty value is only allowed with the is and is not operators, which then test that the attribute is absent or present.
         pDiag.AllowNoValue = (createdOperator.OperatorType = QueryParameterOperator.ParameterOperator.DoesNotEqual _
                                                                 Or createdOperator.OperatorType = QueryParameterOperator.ParameterOperator.Equals)
 
@@ -139,7 +139,7 @@ Public Class AddParameterDialog
                 Me._RelativeDays = pDiag.RelativeDays
                 Me._RelativeDirection = pDiag.RelativeDirection
                 Try
-                    ' The last argument is True only for the within and not-within operators.
+                    ' The last argument is True only for the text length operators (is shorter than, is longer than).
                     ValueBox.Text = GetValueDisplayName(pDiag.SpecifiedValue, attribute.TypeOfValue, attribute.Type = ADAttribute.AttributeType.GroupType, Helper.ShowFullDNs, Me._RelativeDays, Me._RelativeDirection, createdOperator.OperatorType = QueryParameterOperator.ParameterOperator.ShorterThan OrElse createdOperator.OperatorType = QueryParameterOperator.ParameterOperator.LongerThan)
                 Catch ex As Exception
                     MessageBox.Show("Error generating display text for the specified value: " + ex.Message, "Error Generating Display String", MessageBoxButtons.OK, MessageBoxIcon.Error)

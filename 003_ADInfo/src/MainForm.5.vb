@@ -240,7 +240,7 @@ Partial Public Class MainForm
                     Dim NewUserLocations As New List(Of String)
 
                     For Each LI As QueryFileLocation In OpsForm.QueryLocationsListBox.Items
-                        ' Only items whose Type includes the UserConfigurable bit are written
+                        ' Only items whose Type includes the UserLocation bit are written
                         ' back. Any item without that bit is never saved to
                         ' UserQueryFileLocations.
                         If (LI.Type And QueryFileLocation.LocationType.UserLocation) <> 0 Then

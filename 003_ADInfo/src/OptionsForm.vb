@@ -32,7 +32,7 @@ Public Class OptionsForm
         ' Only an empty box is skipped. The text is added as typed, with no check for existence or
         ' duplicates.
         If PathBox.TextLength > 0 Then
-            ' Added locations are always of type User, which is the only type RemoveBtn accepts.
+            ' Added locations are always of type UserLocation, which is the only type RemoveBtn accepts.
             QueryLocationsListBox.Items.Add(New QueryFileLocation(PathBox.Text, QueryFileLocation.LocationType.UserLocation))
             PathBox.Clear()
         End If
@@ -42,8 +42,8 @@ Public Class OptionsForm
         'Cannot remove built in locations or locations defined via GPO
         If QueryLocationsListBox.SelectedItem Is Nothing Then Exit Sub
 
-        ' Equality, not a flag test. A User location that also carries DefaultUserLocation no
-        ' longer equals User, so the current default cannot be removed.
+        ' Equality, not a flag test. A UserLocation location that also carries DefaultLocation no
+        ' longer equals UserLocation, so the current default cannot be removed.
         If CType(QueryLocationsListBox.SelectedItem, QueryFileLocation).Type <> QueryFileLocation.LocationType.UserLocation Then
             MessageBox.Show("This query file location cannot be removed as it is either your default location, a built in location, or has been specified via Group Policy", "Location Cannot Be Removed", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
@@ -181,7 +181,7 @@ Public Class OptionsForm
         For i As Integer = QueryLocationsListBox.Items.Count - 1 To 0 Step -1
             If CType(QueryLocationsListBox.Items.Item(i), QueryFileLocation).Path = queryLocation.Path Then
                 QueryLocationsListBox.Items.RemoveAt(QueryLocationsListBox.SelectedIndex)
-                ' The old flags are kept. For example, User becomes User Or DefaultUserLocation.
+                ' The old flags are kept. For example, UserLocation becomes UserLocation Or DefaultLocation.
                 QueryLocationsListBox.Items.Add(New QueryFileLocation(queryLocation.Path, queryLocation.Type Or QueryFileLocation.LocationType.DefaultLocation))
                 Exit Sub
             End If

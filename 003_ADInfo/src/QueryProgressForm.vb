@@ -182,7 +182,7 @@ Public Class QueryProgressForm
             Dim d As New Action(Of QueryRunner.QueryProgressUpdatedEventArgs)(AddressOf ProgressUpdate)
             Me.Invoke(d, New Object() {Args})
         Else
-            ' Information and CurrentlyPerformingQuery update only the labels. Every other type
+            ' InfoUpdate and GeneralStatusUpdate update only the labels. Every other type
             ' becomes a log row.
             If Args.Type = QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.InfoUpdate Then
                 StatusLbl.Text = Args.Details

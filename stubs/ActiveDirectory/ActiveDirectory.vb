@@ -4,6 +4,7 @@
 ' domain's DNS name resolves to its domain controller, as it does for a domain member; domain
 ' controllers and global catalogs are read from the configuration partition, the schema from the
 ' schema partition; the current domain is the logged-on user's (USERDNSDOMAIN).
+' Searchers are not disposed: now and then Mono's DirectorySearcher.Dispose fails in its LDAP client.
 Imports System.Collections.ObjectModel
 
 Namespace Global.System.DirectoryServices.ActiveDirectory
@@ -40,14 +41,13 @@ Namespace Global.System.DirectoryServices.ActiveDirectory
         ''' <summary>Searches below Dn and returns the values of one attribute of every match</summary>
         Friend Function Find(Server As String, Dn As String, Filter As String, Attribute As String, Optional Scope As SearchScope = SearchScope.Subtree) As List(Of String)
             Dim Values As New List(Of String)
-            Using Searcher As New DirectorySearcher(Entry(Server, Dn), Filter, {Attribute}, Scope)
-                Searcher.PageSize = 1000
-                For Each Result As SearchResult In Searcher.FindAll
-                    For Each Value As Object In Result.Properties(Attribute)
-                        Values.Add(CStr(Value))
-                    Next
+            Dim Searcher As New DirectorySearcher(Entry(Server, Dn), Filter, {Attribute}, Scope)
+            Searcher.PageSize = 1000
+            For Each Result As SearchResult In Searcher.FindAll
+                For Each Value As Object In Result.Properties(Attribute)
+                    Values.Add(CStr(Value))
                 Next
-            End Using
+            Next
             Return Values
         End Function
 
@@ -156,13 +156,12 @@ Namespace Global.System.DirectoryServices.ActiveDirectory
             Get
                 Dim DomainDn As String = DirectoryContext.ToDn(Name)
                 Dim Dcs As New List(Of DomainController)
-                Using Searcher As New DirectorySearcher(_Context.Entry(Name, "CN=Sites," & _Context.RootDse(Name, "configurationNamingContext")), "(&(objectClass=server)(dNSHostName=*))", {"dNSHostName", "serverReference"})
-                    For Each Server As SearchResult In Searcher.FindAll
-                        If Server.Properties.Contains("serverReference") AndAlso CStr(Server.Properties("serverReference")(0)).EndsWith(DomainDn, StringComparison.OrdinalIgnoreCase) Then
-                            Dcs.Add(New DomainController(CStr(Server.Properties("dNSHostName")(0))))
-                        End If
-                    Next
-                End Using
+                Dim Searcher As New DirectorySearcher(_Context.Entry(Name, "CN=Sites," & _Context.RootDse(Name, "configurationNamingContext")), "(&(objectClass=server)(dNSHostName=*))", {"dNSHostName", "serverReference"})
+                For Each Server As SearchResult In Searcher.FindAll
+                    If Server.Properties.Contains("serverReference") AndAlso CStr(Server.Properties("serverReference")(0)).EndsWith(DomainDn, StringComparison.OrdinalIgnoreCase) Then
+                        Dcs.Add(New DomainController(CStr(Server.Properties("dNSHostName")(0))))
+                    End If
+                Next
                 Return Dcs.AsReadOnly
             End Get
         End Property
@@ -178,11 +177,10 @@ Namespace Global.System.DirectoryServices.ActiveDirectory
 
         Public Function GetAllTrustRelationships() As ReadOnlyCollection(Of TrustRelationshipInformation)
             Dim Trusts As New List(Of TrustRelationshipInformation)
-            Using Searcher As New DirectorySearcher(_Context.Entry(Name, "CN=System," & DirectoryContext.ToDn(Name)), "(objectClass=trustedDomain)", {"trustPartner", "trustDirection"})
-                For Each Result As SearchResult In Searcher.FindAll
-                    Trusts.Add(New TrustRelationshipInformation With {.TargetName = CStr(Result.Properties("trustPartner")(0)), .TrustDirection = CType(CInt(Result.Properties("trustDirection")(0)), TrustDirection)})
-                Next
-            End Using
+            Dim Searcher As New DirectorySearcher(_Context.Entry(Name, "CN=System," & DirectoryContext.ToDn(Name)), "(objectClass=trustedDomain)", {"trustPartner", "trustDirection"})
+            For Each Result As SearchResult In Searcher.FindAll
+                Trusts.Add(New TrustRelationshipInformation With {.TargetName = CStr(Result.Properties("trustPartner")(0)), .TrustDirection = CType(CInt(Result.Properties("trustDirection")(0)), TrustDirection)})
+            Next
             Return Trusts.AsReadOnly
         End Function
 
@@ -275,23 +273,22 @@ Namespace Global.System.DirectoryServices.ActiveDirectory
 
         Private Function Search(Filter As String) As List(Of ActiveDirectorySchemaProperty)
             Dim Properties As New List(Of ActiveDirectorySchemaProperty)
-            Using Searcher As New DirectorySearcher(_Context.Entry(_Context.Name, _SchemaDn), "(&(objectClass=attributeSchema)" & Filter & ")", {"lDAPDisplayName", "cn", "attributeSyntax", "oMSyntax", "isSingleValued"}, SearchScope.OneLevel)
-                Searcher.PageSize = 1000
-                For Each Result As SearchResult In Searcher.FindAll
-                    Dim Syntax As ActiveDirectorySyntax
-                    Select Case CStr(Result.Properties("attributeSyntax")(0))
-                        Case "2.5.5.1" : Syntax = ActiveDirectorySyntax.DN
-                        Case "2.5.5.8" : Syntax = ActiveDirectorySyntax.Bool
-                        Case "2.5.5.9" : Syntax = If(CStr(Result.Properties("oMSyntax")(0)) = "2", ActiveDirectorySyntax.Int, ActiveDirectorySyntax.DirectoryString)
-                        Case "2.5.5.10" : Syntax = ActiveDirectorySyntax.OctetString
-                        Case "2.5.5.16" : Syntax = ActiveDirectorySyntax.Int64
-                        Case "2.5.5.17" : Syntax = ActiveDirectorySyntax.Sid
-                        Case Else : Syntax = ActiveDirectorySyntax.DirectoryString
-                    End Select
-                    Properties.Add(New ActiveDirectorySchemaProperty With {.Name = CStr(Result.Properties("lDAPDisplayName")(0)), .CommonName = CStr(Result.Properties("cn")(0)),
-                                   .Syntax = Syntax, .IsSingleValued = CStr(Result.Properties("isSingleValued")(0)).ToUpper = "TRUE"})
-                Next
-            End Using
+            Dim Searcher As New DirectorySearcher(_Context.Entry(_Context.Name, _SchemaDn), "(&(objectClass=attributeSchema)" & Filter & ")", {"lDAPDisplayName", "cn", "attributeSyntax", "oMSyntax", "isSingleValued"}, SearchScope.OneLevel)
+            Searcher.PageSize = 1000
+            For Each Result As SearchResult In Searcher.FindAll
+                Dim Syntax As ActiveDirectorySyntax
+                Select Case CStr(Result.Properties("attributeSyntax")(0))
+                    Case "2.5.5.1" : Syntax = ActiveDirectorySyntax.DN
+                    Case "2.5.5.8" : Syntax = ActiveDirectorySyntax.Bool
+                    Case "2.5.5.9" : Syntax = If(CStr(Result.Properties("oMSyntax")(0)) = "2", ActiveDirectorySyntax.Int, ActiveDirectorySyntax.DirectoryString)
+                    Case "2.5.5.10" : Syntax = ActiveDirectorySyntax.OctetString
+                    Case "2.5.5.16" : Syntax = ActiveDirectorySyntax.Int64
+                    Case "2.5.5.17" : Syntax = ActiveDirectorySyntax.Sid
+                    Case Else : Syntax = ActiveDirectorySyntax.DirectoryString
+                End Select
+                Properties.Add(New ActiveDirectorySchemaProperty With {.Name = CStr(Result.Properties("lDAPDisplayName")(0)), .CommonName = CStr(Result.Properties("cn")(0)),
+                               .Syntax = Syntax, .IsSingleValued = CStr(Result.Properties("isSingleValued")(0)).ToUpper = "TRUE"})
+            Next
             Return Properties
         End Function
 

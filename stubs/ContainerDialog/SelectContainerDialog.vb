@@ -1,6 +1,7 @@
 ' Stand-in for the maker's container picker (Prinovan.ActiveDirectory.Dialogs.SelectContainerDialog),
 ' which can't be had: a plain Windows Forms window listing the domain and its containers and OUs,
 ' read over LDAP. Only the members AD Info calls. Compiled into the GUI.
+' Searchers are not disposed: now and then Mono's DirectorySearcher.Dispose fails in its LDAP client.
 Imports System.DirectoryServices
 Imports System.Windows.Forms
 
@@ -29,12 +30,11 @@ Namespace Global.Prinovan.ActiveDirectory.Dialogs
                     Root.Username = Username
                     Root.Password = Password
                 End If
-                Using Searcher As New DirectorySearcher(Root, "(&(|(objectClass=organizationalUnit)(objectClass=container)(objectClass=builtinDomain))(!(showInAdvancedViewOnly=TRUE)))", {"distinguishedName"})
-                    Searcher.PageSize = 1000
-                    For Each Result As SearchResult In Searcher.FindAll
-                        Containers.Add(CStr(Result.Properties("distinguishedName")(0)))
-                    Next
-                End Using
+                Dim Searcher As New DirectorySearcher(Root, "(&(|(objectClass=organizationalUnit)(objectClass=container)(objectClass=builtinDomain))(!(showInAdvancedViewOnly=TRUE)))", {"distinguishedName"})
+                Searcher.PageSize = 1000
+                For Each Result As SearchResult In Searcher.FindAll
+                    Containers.Add(CStr(Result.Properties("distinguishedName")(0)))
+                Next
             End Using
             Containers.Sort(Function(A, B) String.Compare(String.Join(",", A.Split(","c).Reverse), String.Join(",", B.Split(","c).Reverse), True))
 

@@ -1,6 +1,7 @@
 ' Stand-in for the maker's Windows API library (Prinovan.WindowsApi), which can't be had here.
 ' Only the members the AD Info library calls: a blank icon of the asked size in place of the
 ' icons of dsuiext.dll, and a SID look-up done over LDAP against the given domain controller.
+' Searchers are not disposed: now and then Mono's DirectorySearcher.Dispose fails in its LDAP client.
 Imports System.DirectoryServices
 Imports System.Drawing
 Imports System.Security.Principal
@@ -38,24 +39,23 @@ Namespace Global.Prinovan.WindowsApi
                 SidFilter.Append("\" & B.ToString("x2"))
             Next
 
-            Using Searcher As New DirectorySearcher(New DirectoryEntry("LDAP://" & DomainController), "(objectSid=" & SidFilter.ToString & ")", {"sAMAccountName", "distinguishedName"})
-                Dim Account As SearchResult = Searcher.FindOne
-                If Account Is Nothing Then Return Nothing
+            Dim Searcher As New DirectorySearcher(New DirectoryEntry("LDAP://" & DomainController), "(objectSid=" & SidFilter.ToString & ")", {"sAMAccountName", "distinguishedName"})
+            Dim Account As SearchResult = Searcher.FindOne
+            If Account Is Nothing Then Return Nothing
 
-                Dim Dn As String = CStr(Account.Properties("distinguishedName")(0))
-                Dim DomainDn As String = Dn.Substring(Dn.IndexOf("DC=", StringComparison.OrdinalIgnoreCase))
-                Dim DomainName As String = DomainDn.Split(","c)(0).Substring(3).ToUpper
+            Dim Dn As String = CStr(Account.Properties("distinguishedName")(0))
+            Dim DomainDn As String = Dn.Substring(Dn.IndexOf("DC=", StringComparison.OrdinalIgnoreCase))
+            Dim DomainName As String = DomainDn.Split(","c)(0).Substring(3).ToUpper
 
-                ' The NetBIOS name of the domain is kept on its cross-reference object
-                Searcher.SearchRoot = New DirectoryEntry("LDAP://" & DomainController & "/CN=Partitions,CN=Configuration," & DomainDn)
-                Searcher.Filter = "(&(objectClass=crossRef)(nCName=" & DomainDn & "))"
-                Searcher.PropertiesToLoad.Clear()
-                Searcher.PropertiesToLoad.Add("nETBIOSName")
-                Dim CrossRef As SearchResult = Searcher.FindOne
-                If CrossRef IsNot Nothing AndAlso CrossRef.Properties.Contains("nETBIOSName") Then DomainName = CStr(CrossRef.Properties("nETBIOSName")(0))
+            ' The NetBIOS name of the domain is kept on its cross-reference object
+            Searcher.SearchRoot = New DirectoryEntry("LDAP://" & DomainController & "/CN=Partitions,CN=Configuration," & DomainDn)
+            Searcher.Filter = "(&(objectClass=crossRef)(nCName=" & DomainDn & "))"
+            Searcher.PropertiesToLoad.Clear()
+            Searcher.PropertiesToLoad.Add("nETBIOSName")
+            Dim CrossRef As SearchResult = Searcher.FindOne
+            If CrossRef IsNot Nothing AndAlso CrossRef.Properties.Contains("nETBIOSName") Then DomainName = CStr(CrossRef.Properties("nETBIOSName")(0))
 
-                Return New SecurityPrincipalInfo With {.Domain = DomainName, .Name = CStr(Account.Properties("sAMAccountName")(0))}
-            End Using
+            Return New SecurityPrincipalInfo With {.Domain = DomainName, .Name = CStr(Account.Properties("sAMAccountName")(0))}
         End Function
 
     End Class

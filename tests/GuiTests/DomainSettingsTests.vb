@@ -6,24 +6,16 @@ Public Class DomainSettingsTests
         Dim Dcs As New List(Of String)
         Try
             Using Main = StartMainForm()
-                Answering(Sub() Main.DomainSettingsBtn.PerformClick(),
-                          Sub(Window)
-                              Dim Settings = CType(Window, DomainSettingsDialog)
-                              Settings.SpecifyDomainRadio.Checked = True
-                              Settings.DomainBox.Text = DomainName
-                              Settings.AlternateCredentialsRadio.Checked = True
-                              Settings.UsernameBox.Text = Username
-                              Settings.PasswordBox.Text = Password
-                              Settings.SpecificDCsRadio.Checked = True
-                              Settings.GetDCsBtn.PerformClick()
-                              WaitFor(Function() Settings.DCListBox.Items.Count > 0)
-                              Dcs.AddRange(Settings.DCListBox.Items.Cast(Of String))
-                              Settings.DCListBox.SetItemChecked(0, True)
-                              Settings.UseSslChk.Checked = True
-                              Settings.LdapPortBox.Text = "1636"
-                              Settings.GcPortBox.Text = "13269"
-                              Settings.OKBtn.PerformClick()
-                          End Sub)
+                Connect(Main, AlsoSet:=Sub(Settings)
+                                           Settings.SpecificDCsRadio.Checked = True
+                                           Settings.GetDCsBtn.PerformClick()
+                                           WaitFor(Function() Settings.DCListBox.Items.Count > 0)
+                                           Dcs.AddRange(Settings.DCListBox.Items.Cast(Of String))
+                                           Settings.DCListBox.SetItemChecked(0, True)
+                                           Settings.UseSslChk.Checked = True
+                                           Settings.LdapPortBox.Text = "1636"
+                                           Settings.GcPortBox.Text = "13269"
+                                       End Sub)
                 Assert.Equal({"dc1.adinfo.test"}, Dcs)
                 Assert.Equal(DomainName, Main.DomainLbl.Text)
             End Using

@@ -71,8 +71,8 @@ Public Module Ui
         Return Main
     End Function
 
-    ''' <summary>Sets the Samba domain and its credentials in the Domain Settings window, as a user does</summary>
-    Public Sub Connect(Main As MainForm, Optional Password As String = Nothing)
+    ''' <summary>Sets the Samba domain and its credentials (and anything else AlsoSet sets) in the Domain Settings window, as a user does</summary>
+    Public Sub Connect(Main As MainForm, Optional Password As String = Nothing, Optional AlsoSet As Action(Of DomainSettingsDialog) = Nothing)
         Answering(Sub() Main.DomainSettingsBtn.PerformClick(),
                   Sub(Window)
                       Dim Settings = CType(Window, DomainSettingsDialog)
@@ -81,6 +81,7 @@ Public Module Ui
                       Settings.AlternateCredentialsRadio.Checked = True
                       Settings.UsernameBox.Text = Username
                       Settings.PasswordBox.Text = If(Password, TestDomain.Password)
+                      AlsoSet?.Invoke(Settings)
                       Settings.OKBtn.PerformClick()
                   End Sub)
     End Sub
