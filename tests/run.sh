@@ -16,9 +16,9 @@ RUNNER=$RUNNER_DIR/xunit.console.exe
 passed=0; failed=0
 for dll in tests/*/bin/Debug/net48/*Tests.dll; do
   # Mono's LDAP client also aborts its reader threads, which now and then crashes the runtime
-  # itself: an assembly whose run ends without a summary is run once more
-  for attempt in 1 2; do
-    out=$(cd "$(dirname "$dll")" && timeout 600 mono "$RUNNER" "$(basename "$dll")" -noshadow -parallel none -appdomains denied 2>&1)
+  # itself: an assembly whose run ends without a summary (crashed, or stuck past the timeout) is run again
+  for attempt in 1 2 3; do
+    out=$(cd "$(dirname "$dll")" && timeout 300 mono "$RUNNER" "$(basename "$dll")" -noshadow -parallel none -appdomains denied 2>&1)
     echo "$out"
     line=$(echo "$out" | grep -a -E "Total: [0-9]+" | tail -1)
     [ -n "$line" ] && break

@@ -61,6 +61,13 @@ Public Module Ui
     ''' <summary>The main window, started as the program starts it, with the domain and credentials of the Samba domain</summary>
     Public Function StartMainForm() As MainForm
         Environment.SetEnvironmentVariable("USERDNSDOMAIN", "ADINFO.TEST")
+        ' Settings a test changes are put back here too, in case a run ended before a test could undo them
+        SettingsEditor.UserLdapPort = 389
+        SettingsEditor.UserGcPort = 3268
+        SettingsEditor.UserUseSsl = False
+        SettingsEditor.UserDomainControllers = New List(Of String)
+        SettingsEditor.UserProxyAddress = String.Empty
+        Helper.IsFreeEdition = True
         Dim Main As New MainForm
         ' A username remembered from an earlier start asks for its password
         Answering(Sub() Main.Show(), Sub(Window)
