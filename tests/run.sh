@@ -18,7 +18,8 @@ for dll in tests/*/bin/Debug/net48/*Tests.dll; do
   # Mono's LDAP client also aborts its reader threads, which now and then crashes the runtime
   # itself: an assembly whose run ends without a summary (crashed, or stuck past the timeout) is run again
   for attempt in 1 2 3; do
-    out=$(cd "$(dirname "$dll")" && timeout 300 mono "$RUNNER" "$(basename "$dll")" -noshadow -parallel none -appdomains denied 2>&1)
+    (cd "$(dirname "$dll")" && timeout 300 mono "$RUNNER" "$(basename "$dll")" -noshadow -parallel none -appdomains denied > "$RUNNER_DIR/out" 2>&1)
+    out=$(cat "$RUNNER_DIR/out")
     echo "$out"
     line=$(echo "$out" | grep -a -E "Total: [0-9]+" | tail -1)
     [ -n "$line" ] && break

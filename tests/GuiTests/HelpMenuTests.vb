@@ -18,11 +18,13 @@ Public Class HelpMenuTests
         Return Message
     End Function
 
-    Private Shared ReadOnly UpdatePort As Integer = FreePort()
-
+    ''' <summary>Starts the update server on a free port and points the proxy setting at it</summary>
     Private Shared Function StartUpdateServer(Version As String) As Process
+        Dim UpdatePort = FreePort()
+        SettingsEditor.UserProxyAddress = "127.0.0.1"
+        SettingsEditor.UserProxyPort = UpdatePort
         Dim Script = Path.Combine(Path.GetDirectoryName(GetType(HelpMenuTests).Assembly.Location), "..", "..", "..", "..", "..", "stubs", "update-server", "server.py")
-        Dim Server = Process.Start(New ProcessStartInfo("/usr/bin/python3", """" & Script & """ " & UpdatePort & " " & Version) With {.UseShellExecute = False})
+        Dim Server = StartServer("""" & Script & """ " & UpdatePort & " " & Version)
         WaitFor(Function()
                     Try
                         Using New Net.Sockets.TcpClient("127.0.0.1", UpdatePort)
@@ -38,8 +40,6 @@ Public Class HelpMenuTests
     <Fact>
     Public Sub ANewerVersionIsReportedAndDownloadedThroughTheProxyAndTheSameVersionIsUpToDate()
         Dim Installer = Path.Combine(NewFolder(), "ADInfoInstaller.zip")
-        SettingsEditor.UserProxyAddress = "127.0.0.1"
-        SettingsEditor.UserProxyPort = UpdatePort
         ' Checked from the Help menu here, not at start-up
         Helper.CheckForUpdates = False
         Dim Server = StartUpdateServer("99.1.0.0")

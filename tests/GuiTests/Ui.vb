@@ -58,16 +58,20 @@ Public Module Ui
     ''' <summary>Clicks a window's OK button (a message box's, or the one named OKBtn)</summary>
     Public ReadOnly Ok As Action(Of Form) = Sub(Window) CType(If(Window.Controls.Find("OKBtn", True).FirstOrDefault, Window.Controls.OfType(Of Button).First(Function(B) B.Text = "OK")), Button).PerformClick()
 
+    Private SettingsReset As Boolean
+
     ''' <summary>The main window, started as the program starts it, with the domain and credentials of the Samba domain</summary>
     Public Function StartMainForm() As MainForm
         Environment.SetEnvironmentVariable("USERDNSDOMAIN", "ADINFO.TEST")
-        ' Settings a test changes are put back here too, in case a run ended before a test could undo them
-        SettingsEditor.UserLdapPort = 389
-        SettingsEditor.UserGcPort = 3268
-        SettingsEditor.UserUseSsl = False
-        SettingsEditor.UserDomainControllers = New List(Of String)
-        SettingsEditor.UserProxyAddress = String.Empty
-        Helper.IsFreeEdition = True
+        If Not SettingsReset Then
+            ' Once a run: settings a test changes, in case an earlier run ended before the test undid them
+            SettingsReset = True
+            SettingsEditor.UserLdapPort = 389
+            SettingsEditor.UserGcPort = 3268
+            SettingsEditor.UserUseSsl = False
+            SettingsEditor.UserDomainControllers = New List(Of String)
+            SettingsEditor.UserProxyAddress = String.Empty
+        End If
         Dim Main As New MainForm
         ' A username remembered from an earlier start asks for its password
         Answering(Sub() Main.Show(), Sub(Window)

@@ -40,9 +40,17 @@ Public Module TestDomain
         Return Port
     End Function
 
+    ''' <summary>
+    ''' Starts a Python server; its output goes to pipes of its own, so that it never holds open the output
+    ''' of the test run should the run end without stopping it
+    ''' </summary>
+    Public Function StartServer(Arguments As String) As Process
+        Return Process.Start(New ProcessStartInfo("/usr/bin/python3", Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+    End Function
+
     ''' <summary>Starts an SMTP server on loopback that stores each message it receives in a maildir</summary>
     Public Function StartSmtpServer(Port As Integer, MailDir As String) As Process
-        Dim Server = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & Port & " -c aiosmtpd.handlers.Mailbox " & MailDir) With {.UseShellExecute = False})
+        Dim Server = StartServer("-m aiosmtpd -n -l 127.0.0.1:" & Port & " -c aiosmtpd.handlers.Mailbox " & MailDir)
         For I = 1 To 50
             Try
                 Using Client As New Net.Sockets.TcpClient("127.0.0.1", Port)
