@@ -13,6 +13,11 @@ RUNNER_DIR=$(mktemp -d)
 cp "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/* "$RUNNER_DIR"
 sed -i 's|<runtime>|<runtime><legacyUnhandledExceptionPolicy enabled="1" />|' "$RUNNER_DIR/xunit.console.exe.config"
 RUNNER=$RUNNER_DIR/xunit.console.exe
+# The test processes get a home and registry of their own, apart from the user's: Mono keeps HKCU under
+# $HOME/.mono/registry and HKLM under $MONO_REGISTRY_PATH (else /etc/mono/registry). Its roaming AppData
+# folder (~/.config) is there, as in a user's home: ADInfoCmd writes mail attachments there when TEMP and TMP are unset
+export XAUTHORITY=${XAUTHORITY:-$HOME/.Xauthority} HOME=$RUNNER_DIR/home MONO_REGISTRY_PATH=$RUNNER_DIR/registry
+mkdir -p "$HOME/.config"
 passed=0; failed=0
 for dll in tests/*/bin/Debug/net48/*Tests.dll; do
   # Mono's LDAP client also aborts its reader threads, which now and then crashes the runtime
