@@ -724,7 +724,7 @@ Partial Public Class ADAttribute
         ' Instances match only when they have exactly the same runtime type and UniqueIDs that are
         ' equal ignoring case. For example, two Custom attributes with IDs "Foo" and "foo" are
         ' equal.
-        Return obj.GetType Is Me.GetType AndAlso String.Compare(CType(obj, ADAttribute).UniqueID, UniqueID, True) = 0
+        Return obj IsNot Nothing AndAlso obj.GetType Is Me.GetType AndAlso String.Compare(CType(obj, ADAttribute).UniqueID, UniqueID, True) = 0
     End Function
 
     ''' <remarks>Implements IComparable such that it can be used by List(Of T).Sort, etc - sorts alphabetically by friendly name</remarks>
