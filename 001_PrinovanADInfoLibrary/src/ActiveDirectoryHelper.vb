@@ -121,7 +121,8 @@ Public Class ActiveDirectoryHelper
         Dim DomainContext As DirectoryContext = GetDomainContext(DomainName, ConnectionUsername, ConnectionPassword)
 
         ' Process any DCs in the domain
-        For Each DC As DomainController In System.DirectoryServices.ActiveDirectory.Domain.GetDomain(DomainContext).DomainControllers
+        Using DomainObject As Domain = System.DirectoryServices.ActiveDirectory.Domain.GetDomain(DomainContext)
+        For Each DC As DomainController In DomainObject.DomainControllers
             ' Add the domain controller to the list
             Try
                 ' A failure for one DC is logged and skipped, so the list can hold fewer names
@@ -134,6 +135,7 @@ Public Class ActiveDirectoryHelper
             ' Release the domain controller resources
             DC.Dispose()
         Next
+        End Using
 
         ' Sort the list alphabetically.
         Results.Sort()
@@ -166,6 +168,8 @@ Public Class ActiveDirectoryHelper
         Do
             ' Update the index to that of the next comma
             LastIndex = DistinguishedName.IndexOf(",", LastIndex)
+            ' No unescaped comma remains, so this is the last node.
+            If LastIndex = -1 Then Return DistinguishedName.Substring(StartIndex).Replace("\,", ",")
             ' A comma preceded by a backslash belongs to the value, so the search resumes
             ' after it. For "CN=Smith\, John,OU=Staff" from index 0, the comma at 9 is skipped
             ' and the node ends at 15. OutLastIndex becomes 16, and "CN=Smith, John" is
@@ -254,7 +258,11 @@ Public Class ActiveDirectoryHelper
     ''' <returns>The name of the DC located</returns>
     Public Shared Function GetSingleDomainController(DomainName As String, ConnectionUsername As String, ConnectionPassword As String) As String
         ' Returns whichever DC the locator finds; no particular DC is preferred.
-        Return System.DirectoryServices.ActiveDirectory.Domain.GetDomain(GetDomainContext(DomainName, ConnectionUsername, ConnectionPassword)).FindDomainController().Name
+        Using DomainObject As Domain = System.DirectoryServices.ActiveDirectory.Domain.GetDomain(GetDomainContext(DomainName, ConnectionUsername, ConnectionPassword))
+            Using DC As DomainController = DomainObject.FindDomainController()
+                Return DC.Name
+            End Using
+        End Using
     End Function
 
     ''' <summary>
