@@ -114,7 +114,7 @@ Public Class QueryParameterOperator
     Public Overrides Function Equals(obj As Object) As Boolean
         ' Only the exact runtime type and OperatorType are compared, so two separate instances of
         ' the same operator are equal.
-        Return obj.GetType Is Me.GetType AndAlso CType(obj, QueryParameterOperator).OperatorType = OperatorType
+        Return obj IsNot Nothing AndAlso obj.GetType Is Me.GetType AndAlso CType(obj, QueryParameterOperator).OperatorType = OperatorType
     End Function
 
     ''' <remarks>Implements an equals function for the current type - compares the operator property</remarks>
