@@ -778,9 +778,9 @@ Public Class SettingsEditor
 
 
     Dim plainTextBytes As Byte()
-    ' Encrypt and Decrypt both use ASCII and must keep the same encoding for stored values to read
+    ' Encrypt and Decrypt both use UTF-8 and must keep the same encoding for stored values to read
     ' back.
-    plainTextBytes = Encoding.ASCII.GetBytes(plainText)
+    plainTextBytes = Encoding.UTF8.GetBytes(plainText)
 
 
     Dim password As Rfc2898DeriveBytes
@@ -889,7 +889,7 @@ Public Class SettingsEditor
 
     Dim plainText As String
     ' Only the bytes actually read are decoded, so the buffer's unused tail is dropped.
-    plainText = Encoding.ASCII.GetString(plainTextBytes, 0, decryptedByteCount)
+    plainText = Encoding.UTF8.GetString(plainTextBytes, 0, decryptedByteCount)
 
     Decrypt = plainText
   End Function
