@@ -86,9 +86,9 @@ Public Class SmtpServerSettings
 
 #Region "Methods"
   Public Sub SaveToFile(ByVal FilePath As String)
-    ' For a bare file name GetDirectoryName returns an empty string, and CreateDirectory then
-    ' throws.
-    If Not Directory.Exists(Path.GetDirectoryName(FilePath)) Then
+    ' For a bare file name GetDirectoryName returns an empty string, and no directory is
+    ' created.
+    If Not String.IsNullOrEmpty(Path.GetDirectoryName(FilePath)) AndAlso Not Directory.Exists(Path.GetDirectoryName(FilePath)) Then
       Directory.CreateDirectory(Path.GetDirectoryName(FilePath))
     End If
 
