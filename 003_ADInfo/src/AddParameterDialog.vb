@@ -129,13 +129,15 @@ Public Class AddParameterDialog
             Me._ParamValue = pDiag.SpecifiedValue
             Me._Prompt = pDiag.PromptChk.Checked
             Me._NoValue = pDiag.NoValue
+            Me._RelativeDays = -1
+            Me._RelativeDirection = False
             If Me._Prompt Then
                 ValueBox.Text = "[User Specified Value]"
             ElseIf Me._NoValue Then
                 ValueBox.Text = "[No Value]"
             Else
                 ' Relative date settings are only taken for a fixed value; the prompt and no-value
-                ' branches keep the earlier ones.
+                ' branches leave them cleared.
                 Me._RelativeDays = pDiag.RelativeDays
                 Me._RelativeDirection = pDiag.RelativeDirection
                 Try
@@ -146,5 +148,6 @@ Public Class AddParameterDialog
                 End Try
             End If
         End If
+        pDiag.Dispose()
     End Sub
 End Class
