@@ -162,6 +162,7 @@ Public Class CmdLineConfigForm
                 ' message above.
                 CmdFile.LdapPort = 389
                 CmdFile.GcPort = 3268
+                CmdFile.UseSsl = False
 
             End If
 
@@ -227,6 +228,10 @@ Public Class CmdLineConfigForm
 
                     CmdFile.EmailAttachmentName = AttachmentNameBox.Text
 
+                Else
+
+                    CmdFile.EmailAttachmentName = Nothing
+
                 End If
 
                 CmdFile.EmailSettings = _EmailSettings
@@ -235,6 +240,7 @@ Public Class CmdLineConfigForm
 
                 CmdFile.EmailRecipient = Nothing
                 CmdFile.EmailAttachmentExtension = Nothing
+                CmdFile.EmailAttachmentName = Nothing
                 CmdFile.EmailSettings = Nothing
 
             End If
@@ -374,7 +380,7 @@ Public Class CmdLineConfigForm
     Private Sub SmtpBtn_Click(sender As Object, e As EventArgs) Handles SmtpBtn.Click
 
         'Open the SMTP server configuration dialog
-        Dim editSmtpDlg As New EditSmtpDialog
+        Using editSmtpDlg As New EditSmtpDialog
 
         editSmtpDlg.SmtpSettings = _EmailSettings
 
@@ -398,6 +404,8 @@ Public Class CmdLineConfigForm
             End Try
 
         End If
+
+        End Using
 
     End Sub
 
