@@ -60,12 +60,13 @@ Public Class EditSmtpDialog
 
         Try
             ' Uses the current box values, so settings can be tested before pressing OK.
-            Dim smtp As New Net.Mail.SmtpClient(ServerBox.Text, CInt(PortBox.Text))
+            Using smtp As New Net.Mail.SmtpClient(ServerBox.Text, CInt(PortBox.Text))
             smtp.EnableSsl = RequireSslChk.Checked
             If String.IsNullOrEmpty(UsernameBox.Text) = False Then
                 smtp.Credentials = New Net.NetworkCredential(UsernameBox.Text, PassBox.Text)
             End If
             smtp.Send(FromBox.Text, TestBox.Text, "AD Info Test Email", "This is a test email from AD Info, sent by " & Environment.UserName)
+            End Using
         Catch ex As Exception
             ' The inner exception, when present, carries the underlying cause of the failure.
             If ex.InnerException Is Nothing Then
