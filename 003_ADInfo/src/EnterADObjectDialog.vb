@@ -61,7 +61,7 @@ Public Class EnterADObjectDialog
         Dim ObjectName As String = String.Empty
         ' "*" becomes an empty name, so the trailing "*" in the filter matches every object
         ' allowed by BaseFilter.
-        If Me.NameBox.Text <> "*" Then ObjectName = Me.NameBox.Text
+        If Me.NameBox.Text <> "*" Then ObjectName = EscapeFilterValue(Me.NameBox.Text)
 
         'Attempt to find the object in the domain
         Dim Filter As String = Me.BaseFilter
@@ -74,7 +74,7 @@ Public Class EnterADObjectDialog
                                     "(|" & _
                                         "(sAMAccountName=" & ObjectName & "*)" & _
                                         "(cn=" & ObjectName & "*)" & _
-                                    ")"
+                                    "))"
 
         Else
             ' Example: BaseFilter "(objectClass=group)" and name "adm" give
@@ -89,6 +89,11 @@ Public Class EnterADObjectDialog
         th.IsBackground = True
         th.Start(Filter)
     End Sub
+
+    ' "*" is left as typed so that it still works as a wildcard.
+    Private Shared Function EscapeFilterValue(ByVal Value As String) As String
+        Return Value.Replace("\", "\5c").Replace("(", "\28").Replace(")", "\29").Replace(ControlChars.NullChar, "\00")
+    End Function
 
     ''' <summary>
     ''' Runs on the worker thread; every outcome ends in FindObjectsFinished, directly or through
@@ -254,7 +259,7 @@ Public Class EnterADObjectDialog
             ' A typed path is discarded when leaving manual mode. Checked is already False, so OK
             ' needs a new check.
             PathBox.Clear()
-            CheckNameBtn.Enabled = True
+            CheckNameBtn.Enabled = (NameBox.TextLength > 0)
             NameBox.Enabled = True
             CheckNameImage.Show()
             CheckNameLbl.Show()
