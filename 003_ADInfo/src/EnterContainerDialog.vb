@@ -36,6 +36,7 @@ Public Class EnterContainerDialog
             ' Escaped "\/" becomes "/", and a dummy CN=Ignore child is put under the selection so
             ' that its parent container is the selected path.
             PathBox.Text = ActiveDirectoryHelper.GetParentContainerFromPath("CN=Ignore," & dialog.SelectedContainer.Replace("\/", "/"))
+            PathBox.ForeColor = Color.Black
         End If
 
     End Sub
@@ -55,7 +56,7 @@ Public Class EnterContainerDialog
 
     Private Sub NoValueRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NoValueRadio.CheckedChanged
         If NoValueRadio.Checked Then
-            _ControlNamesToIgnore.AddRange(New String() {"PathBox", "BrowseBtn"})
+            _ControlNamesToIgnore.AddRange(New String() {"PathBox", "ContainerBrowseBtn"})
         Else
             _ControlNamesToIgnore.Clear()
         End If
