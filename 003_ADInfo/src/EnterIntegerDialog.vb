@@ -58,13 +58,18 @@ Public Class EnterIntegerDialog
                     Exit Sub
                 End If
 
-                ' IsNumeric also passes input such as "2.5" or "1e3". CInt and CLng round halves
-                ' to even, so "2.5" gives 2. Values outside the target range throw
+                ' IsNumeric also passes input such as "2.5" or "1e3". Values with a fractional part
+                ' are rejected below rather than rounded. Values outside the target range throw
                 ' OverflowException, which is caught below.
                 Try
                     'Apply the specified number to the Value Provider
                     'NB testing has revealed the need to convert to Integer (Int32) or Long (Int64) to avoid 
                     'support / recognition problems in the AD UsersUI plug-in
+
+                    If CDec(Me.NumberBox.Text) <> Decimal.Truncate(CDec(Me.NumberBox.Text)) Then
+                        MessageBox.Show("Only whole numbers are allowed - please enter an integer", "Invalid Input", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        Exit Sub
+                    End If
 
                     If IsLargeInteger Then
                         SpecifiedValue = CLng(Me.NumberBox.Text)
