@@ -37,7 +37,7 @@ Public Class GetDomainDialog
             Exit Sub
         End If
         ' The user may have cancelled and the form may be disposed before the lookup returns.
-        If Me.IsDisposed = False Then
+        If Me.IsDisposed = False AndAlso Cancelled = False Then
             If Failed Then
                 MessageBox.Show("Error getting current user's domain name: " & Message & vbNewLine & vbNewLine & "You can specify the name of the domain that you would like to connect to in the Tools -> Domain Settings window and you can prevent the application from attempting to get the current user's domain name on startup from the Tools -> Options window", "Error Getting Current Domain Name", MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
                 Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
