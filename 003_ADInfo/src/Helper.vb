@@ -455,7 +455,7 @@ Friend Class Helper
             _GetDomainAtStartup = TempString.Value
         Catch ex As Exception
             LastError = ex.Message
-            SettingsErrors &= "GetDomainAtStartup"
+            SettingsErrors &= "GetDomainAtStartup" & Environment.NewLine
         End Try
 
         Try
@@ -472,7 +472,7 @@ Friend Class Helper
             _ShowNewQueryOptionsDialog = TempString.Value
         Catch ex As Exception
             LastError = ex.Message
-            SettingsErrors &= "ShowNewQueryOptionsDialog"
+            SettingsErrors &= "ShowNewQueryOptionsDialog" & Environment.NewLine
         End Try
 
         Try
@@ -489,7 +489,7 @@ Friend Class Helper
             _AppendParentContainers = TempString.Value
         Catch ex As Exception
             LastError = ex.Message
-            SettingsErrors &= "AppendParentContainers"
+            SettingsErrors &= "AppendParentContainers" & Environment.NewLine
         End Try
 
         Try
@@ -506,7 +506,7 @@ Friend Class Helper
             _CheckForUpdates = TempString.Value
         Catch ex As Exception
             LastError = ex.Message
-            SettingsErrors &= "CheckForUpdates"
+            SettingsErrors &= "CheckForUpdates" & Environment.NewLine
         End Try
 
         Try
@@ -523,7 +523,7 @@ Friend Class Helper
             _SeparateLines = TempString.Value
         Catch ex As Exception
             LastError = ex.Message
-            SettingsErrors &= "SeparateLines"
+            SettingsErrors &= "SeparateLines" & Environment.NewLine
         End Try
 
         Try
@@ -540,7 +540,7 @@ Friend Class Helper
             _ShowFullDNs = TempString.Value
         Catch ex As Exception
             LastError = ex.Message
-            SettingsErrors &= "ShowFullDNs"
+            SettingsErrors &= "ShowFullDNs" & Environment.NewLine
         End Try
 
         Try
@@ -557,7 +557,7 @@ Friend Class Helper
             _GroupAttributes = TempString.Value
         Catch ex As Exception
             LastError = ex.Message
-            SettingsErrors &= "GroupAttributes"
+            SettingsErrors &= "GroupAttributes" & Environment.NewLine
         End Try
 
         Try
@@ -574,7 +574,7 @@ Friend Class Helper
             _RememberAttributeSelections = TempString.Value
         Catch ex As Exception
             LastError = ex.Message
-            SettingsErrors &= "RememberAttributeSelections"
+            SettingsErrors &= "RememberAttributeSelections" & Environment.NewLine
         End Try
 
         Try
@@ -591,7 +591,7 @@ Friend Class Helper
             _DefaultContainer = TempString
         Catch ex As Exception
             LastError = ex.Message
-            SettingsErrors &= "DefaultContainer"
+            SettingsErrors &= "DefaultContainer" & Environment.NewLine
         End Try
 
         Try
@@ -608,7 +608,7 @@ Friend Class Helper
             _CustomAttributeFilePath = TempString
         Catch ex As Exception
             LastError = ex.Message
-            SettingsErrors &= "CustomAttributeFilePath"
+            SettingsErrors &= "CustomAttributeFilePath" & Environment.NewLine
         End Try
 
         Try
@@ -625,7 +625,7 @@ Friend Class Helper
             _DefaultContainerIncludeSub = TempString.Value
         Catch ex As Exception
             LastError = ex.Message
-            SettingsErrors &= "DefaultContainerIncludeSub"
+            SettingsErrors &= "DefaultContainerIncludeSub" & Environment.NewLine
         End Try
 
         Try
@@ -642,7 +642,7 @@ Friend Class Helper
             _StopOnSingleDCFailure = TempString.Value
         Catch ex As Exception
             LastError = ex.Message
-            SettingsErrors &= "StopOnSingleDCFailure"
+            SettingsErrors &= "StopOnSingleDCFailure" & Environment.NewLine
         End Try
 
         Try
@@ -657,7 +657,7 @@ Friend Class Helper
             End If
         Catch ex As Exception
             LastError = ex.Message
-            SettingsErrors &= "ForceDefaultSearchLocation"
+            SettingsErrors &= "ForceDefaultSearchLocation" & Environment.NewLine
         End Try
 
         If LastError <> String.Empty Then
@@ -710,7 +710,7 @@ Friend Class Helper
             Catch ex As Exception
                 Throw New ApplicationException("Custom attribute XML file found but error encountered whilst loading attributes: " & ex.Message)
             End Try
-        Else
+        ElseIf Not File.Exists(Helper.CustomAttributeFilePath) Then
             ' File doesn't exist
 
             Try
