@@ -216,9 +216,9 @@ Partial Public Class MainForm
                             'Build a C1XLBook to use for Excel output
                             Using excelBook As New C1XLBook
                                 Dim FileFormat As FileFormat = FileFormat.OpenXml
-                                ' The extension check is case-sensitive, so ".XLS" or ".Xls" is
-                                ' saved in the OpenXml format with Excel 2007 compatibility.
-                                If Path.GetExtension(exportDialog.FilePath) = ".xls" Then
+                                ' The extension check ignores case, so ".XLS" or ".Xls" is also
+                                ' saved in the Biff8 format with Excel 2003 compatibility.
+                                If String.Equals(Path.GetExtension(exportDialog.FilePath), ".xls", StringComparison.OrdinalIgnoreCase) Then
                                     FileFormat = FileFormat.Biff8
                                     excelBook.CompatibilityMode = CompatibilityMode.Excel2003
                                 Else
@@ -304,25 +304,27 @@ Partial Public Class MainForm
                                                 If cellData.Length > 7000 Then
                                                     'Text is too long, split into multiple cells...
                                                     Dim c As Integer = 0
+                                                    Dim r As Integer = cellOffset
                                                     While c < cellData.Length
                                                         Dim l As Integer = 7000
                                                         If cellData.Length - c < l Then
                                                             l = cellData.Length - c
                                                         End If
-                                                        excelSheet(i + 8 + extraRows, j + 1).Value = cellData.Substring(c, l)
-                                                        excelSheet(i + 8 + extraRows, j + 1).Style = contentStyle
-                                                        ' Only a full 7000-character chunk moves the
-                                                        ' following text down a row. The last, shorter chunk
-                                                        ' leaves extraRows alone, so the next grid row
+                                                        excelSheet(i + 8 + r, j + 1).Value = cellData.Substring(c, l)
+                                                        excelSheet(i + 8 + r, j + 1).Style = contentStyle
+                                                        ' Only a full 7000-character chunk with more text
+                                                        ' after it moves the following text down a row. The
+                                                        ' last chunk adds no row, so the next grid row
                                                         ' starts directly under it.
-                                                        If l = 7000 Then
+                                                        If l = 7000 AndAlso c + l < cellData.Length Then
                                                             'add comment to explain why two cells were added
-                                                            excelSheet.Comments.Add(i + 8 + extraRows, j + 1, "AD Info", "Value has been split into the cell below as it was too large for a single cell")
+                                                            excelSheet.Comments.Add(i + 8 + r, j + 1, "AD Info", "Value has been split into the cell below as it was too large for a single cell")
                                                             'There's text left to be added, move down a line then loop
-                                                            extraRows = extraRows + 1
+                                                            r = r + 1
                                                         End If
                                                         c += l
                                                     End While
+                                                    If r > extraRows Then extraRows = r
                                                 Else
                                                     'Normal cell
                                                     excelSheet(i + 8 + cellOffset, j + 1).Value = cellData
