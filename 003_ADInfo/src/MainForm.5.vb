@@ -203,7 +203,7 @@ Partial Public Class MainForm
                                 ElseIf R = Windows.Forms.DialogResult.No Then
                                     NewOverwriteCustomAttributeDefinitionsFlag = False
                                 Else
-                                    NewOverwriteCustomAttributeDefinitionsFlag = False
+                                    OpsForm.CustomAttributesXmlFilePathBox.Text = Helper.CustomAttributeFilePath
                                 End If
                             End If
 
