@@ -496,6 +496,7 @@ Partial Public Class MainForm
                             QueryExecutor.DomainName = DomainDialog.DomainName
                             Helper.DomainName = DomainDialog.DomainName
                             DomainLbl.Text = DomainDialog.DomainName
+                            AttribDialog.DomainName = DomainDialog.DomainName
                         Else
                             Exit Sub
                         End If
