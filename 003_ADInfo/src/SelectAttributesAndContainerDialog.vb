@@ -143,7 +143,7 @@ Public Class SelectAttributesAndContainerDialog
             Dim item = AttributesListBox.Items(i)
             If DirectCast(item.Tag, ADAttribute).IsRequired Then
                 If item.Checked Then
-                    Exit For
+                    Continue For
                 End If
                 MessageBox.Show("A required attribute (" & item.Text & ") has not been selected for inclusion in the output. Please select this attribute before continuing.", "Required Attribute Not Selected", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
