@@ -86,6 +86,7 @@ Module MainModule
         Catch ex As Exception
             ' _CmdFile is always set at this point. SendEmail does nothing when no recipient is
             ' configured, so a failed query then shows only in the log.
+            LogMessage("Fatal error running query """ & _CmdFile.Query.Name & """: " & ex.Message)
             SendEmail("Fatal error running query """ & _CmdFile.Query.Name & """", "The following fatal error was encountered whilst attempting to run the query " & _CmdFile.Query.Name & vbNewLine & vbNewLine & ex.Message, Nothing)
         End Try
 
@@ -421,23 +422,25 @@ Module MainModule
                                     Dim Val As String = CStr(Results(i).Attributes(_CmdFile.IncludedAttributes(j).UniqueID))
                                     If String.IsNullOrEmpty(Val) Then Val = String.Empty
                                     ' Long values are split into 7000-character chunks down
-                                    ' consecutive rows. A full chunk gets a cell comment and
-                                    ' pushes every later row down by one. Example: 15000 chars
+                                    ' consecutive rows. A chunk with more following gets a cell
+                                    ' comment and pushes every later row down by one. Example: 15000 chars
                                     ' gives 7000, 7000 and 1000 on three rows, two comments, and
                                     ' LastCellOffset grows by 2.
                                     If Val.Length > 7000 Then
                                         Dim LoopOffset As Integer = 0
+                                        Dim RowOffset As Integer = CurrentLastCellOffset
                                         Do While LoopOffset < Val.Length
                                             Dim CharSize As Integer = 7000
                                             If Val.Length - LoopOffset < CharSize Then CharSize = Val.Length - LoopOffset
-                                            Ws(i + 8 + LastCellOffset, j + 1).Value = Val.Substring(LoopOffset, CharSize)
-                                            Ws(i + 8 + LastCellOffset, j + 1).Style = CellStyle
-                                            If CharSize = 7000 Then
-                                                Ws.Comments.Add(i + 8 + LastCellOffset, j + 1, "AD Info", "Value has been split into the cell below as it was too large for a single cell")
-                                                LastCellOffset += 1
+                                            Ws(i + 8 + RowOffset, j + 1).Value = Val.Substring(LoopOffset, CharSize)
+                                            Ws(i + 8 + RowOffset, j + 1).Style = CellStyle
+                                            If CharSize = 7000 AndAlso LoopOffset + CharSize < Val.Length Then
+                                                Ws.Comments.Add(i + 8 + RowOffset, j + 1, "AD Info", "Value has been split into the cell below as it was too large for a single cell")
+                                                RowOffset += 1
                                             End If
                                             LoopOffset += CharSize
                                         Loop
+                                        If RowOffset > LastCellOffset Then LastCellOffset = RowOffset
                                     Else
                                         Ws(i + 8 + CurrentLastCellOffset, j + 1).Value = Val
                                         Ws(i + 8 + CurrentLastCellOffset, j + 1).Style = CellStyle
