@@ -277,7 +277,7 @@ Partial Public Class MainForm
             If Param.Prompt Then
                 ' The entry dialog is chosen by the attribute's value type, its type and the
                 ' operator.
-                Dim QueryEntryDialog As BaseAttributeDialog = Helper.GetParamEntryDialog(Param.Attribute.TypeOfValue, Param.Attribute.Type, Param.SpecifiedOperator.OperatorType)
+                Using QueryEntryDialog As BaseAttributeDialog = Helper.GetParamEntryDialog(Param.Attribute.TypeOfValue, Param.Attribute.Type, Param.SpecifiedOperator.OperatorType)
                 'get domain name
                 If QueryExecutor.DomainName = String.Empty Then
                     Using GetDomain As New GetDomainDialog
@@ -285,6 +285,7 @@ Partial Public Class MainForm
                             QueryExecutor.DomainName = GetDomain.DomainName
                             Helper.DomainName = GetDomain.DomainName
                             DomainLbl.Text = GetDomain.DomainName
+                            QueryEntryDialog.DomainName = GetDomain.DomainName
                         Else
                             Return False
                         End If
@@ -320,6 +321,7 @@ Partial Public Class MainForm
                     ' their new values.
                     Return False
                 End If
+                End Using
             Else
                 ' A value of -1 means the parameter has no relative date. For other values the
                 ' date is recomputed on every run. With RelativeDateDays = 30, True gives midnight
@@ -375,6 +377,7 @@ Partial Public Class MainForm
                         QueryExecutor.DomainName = GetDomain.DomainName
                         Helper.DomainName = GetDomain.DomainName
                         DomainLbl.Text = GetDomain.DomainName
+                        SelectAttribForm.DomainName = GetDomain.DomainName
                     Else
                         Exit Sub
                     End If
