@@ -248,7 +248,7 @@ namespace Prinovan.AdInfo
 			string base64String;
 			byte[] bytes = Encoding.ASCII.GetBytes(initVector);
 			byte[] numArray = Encoding.ASCII.GetBytes(saltValue);
-			byte[] bytes1 = Encoding.ASCII.GetBytes(plainText);
+			byte[] bytes1 = Encoding.UTF8.GetBytes(plainText);
 			byte[] bytes2 = (new Rfc2898DeriveBytes(passPhrase, numArray, passwordIterations)).GetBytes(checked((int)Math.Round((double)keySize / 8)));
             ICryptoTransform cryptoTransform = (new AesCryptoServiceProvider()
 			{
@@ -285,7 +285,7 @@ namespace Prinovan.AdInfo
 			int num = cryptoStream.Read(numArray1, 0, numArray1.Length);
 			memoryStream.Close();
 			cryptoStream.Close();
-			return Encoding.ASCII.GetString(numArray1, 0, num);
+			return Encoding.UTF8.GetString(numArray1, 0, num);
 		}
 	}
 }
