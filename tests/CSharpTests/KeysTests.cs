@@ -39,6 +39,7 @@ namespace CSharpTests
             string Encrypted = Keys.EncryptString("P@ssw0rd with spaces");
             Assert.NotEqual("P@ssw0rd with spaces", Encrypted);
             Assert.Equal("P@ssw0rd with spaces", Keys.DecryptString(Encrypted));
+            Assert.Equal("Grüße1", Keys.DecryptString(Keys.EncryptString("Grüße1")));
             Assert.Equal(string.Empty, Keys.EncryptString(null));
         }
 

@@ -81,6 +81,26 @@ Public Class MainModuleTests
             Dim Names = {Sheet.GetRow(8).GetCell(1).StringCellValue, Sheet.GetRow(9).GetCell(1).StringCellValue}
             Assert.Equal({"Alice Smith", "Bob Smithers"}, Names.OrderBy(Function(N) N))
         End Using
+
+        ' A value over 7000 characters goes down the rows of its own result: each starts on the result's row,
+        ' and the next result follows right under the last chunk
+        Dim Cmd = CType(Main.GetField("_CmdFile", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), CommandLineFile)
+        Dim LongItem As New QueryResultItem, NextItem As New QueryResultItem
+        For Each Attribute In Cmd.IncludedAttributes
+            LongItem.Attributes(Attribute.UniqueID) = New String("d"c, 8000)
+            NextItem.Attributes(Attribute.UniqueID) = "Next"
+        Next
+        LongItem.Attributes("Cn") = New String("n"c, 14000)
+        CType(CallPrivate("ExportResults", "xlsx", Path.Combine(Folder, "Long.xlsx"), New List(Of QueryResultItem) From {LongItem, NextItem}), Stream).Dispose()
+        Using Stream = File.OpenRead(Path.Combine(Folder, "Long.xlsx"))
+            Dim Sheet = New NPOI.XSSF.UserModel.XSSFWorkbook(Stream).GetSheetAt(0)
+            Dim Lengths = Function(Heading As String)
+                              Dim Column = Enumerable.Range(1, 3).Single(Function(C) Sheet.GetRow(7).GetCell(C).StringCellValue = Heading)
+                              Return Enumerable.Range(8, 3).Select(Function(R) Sheet.GetRow(R).GetCell(Column).StringCellValue.Length)
+                          End Function
+            Assert.Equal({7000, 7000, 4}, Lengths("Name"))
+            Assert.Equal({7000, 1000, 4}, Lengths("Display Name"))
+        End Using
     End Sub
 
     <Fact>

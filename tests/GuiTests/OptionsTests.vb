@@ -22,6 +22,10 @@ Public Class OptionsTests
                               Options.UseProxyChk.Checked = True
                               Options.ProxyBox.Text = "127.0.0.1"
                               Options.ProxyPortBox.Text = "8099"
+                              Options.ProxyAuthChk.Checked = True
+                              Options.ProxyAltRadio.Checked = True
+                              Options.ProxyUsernameBox.Text = "proxyuser"
+                              Options.ProxyPasswordBox.Text = "Grüße1"
                               Options.CustomAttributesXmlFilePathBox.Text = AttributesFile
                               Options.OptionsTabControl.SelectedTab = Options.AttributesTab
                               Options.AddCustomBtn.PerformClick()
@@ -45,18 +49,27 @@ Public Class OptionsTests
                 Answering(Sub() Main.OptionsToolStripMenuItem.PerformClick(),
                           Sub(Window)
                               Dim Options = CType(Window, OptionsForm)
-                              Reloaded = String.Join("|", Options.ProxyBox.Text, Options.ProxyPortBox.Text,
+                              Reloaded = String.Join("|", Options.ProxyBox.Text, Options.ProxyPortBox.Text, Options.ProxyPasswordBox.Text,
                                                      Options.QueryLocationsListBox.Items.Cast(Of QueryFileLocation).Any(Function(L) L.Path = Folder),
                                                      Options.CustomAttributesDGV.Rows.Cast(Of DataGridViewRow).Any(Function(R) CStr(R.Cells("DisplayNameCol").Value) = "Employee number"))
                               Options.CancelBtn.PerformClick()
                           End Sub)
             End Using
-            Assert.Equal("127.0.0.1|8099|True|True", Reloaded)
+            Assert.Equal("127.0.0.1|8099|Grüße1|True|True", Reloaded)
+
+            ' A new start in the free edition leaves the custom attribute file as it is
+            Helper.IsFreeEdition = True
+            ADAttribute.CustomAttributes.Clear()
+            StartMainForm().Dispose()
+            Assert.Contains("employeeNumber", File.ReadAllText(AttributesFile))
         Finally
             Helper.IsFreeEdition = True
             Helper.CustomAttributeFilePath = OriginalAttributesFile
             Helper.UserQueryFileLocations = New List(Of String)
             SettingsEditor.UserProxyAddress = String.Empty
+            SettingsEditor.UserProxyAuthRequired = False
+            SettingsEditor.UserProxyUsername = String.Empty
+            SettingsEditor.UserProxyPassword = String.Empty
             ADAttribute.CustomAttributes.Clear()
         End Try
     End Sub
