@@ -442,136 +442,136 @@ Friend Class Helper
         Dim LastError = String.Empty
 
         Try
-            Dim TempString As Boolean? = Nothing
+            Dim TempBoolean As Boolean? = Nothing
 
-            TempString = SettingsEditor.GpoGetDomainAtStartup
+            TempBoolean = SettingsEditor.GpoGetDomainAtStartup
 
-            If TempString Is Nothing Then
-                TempString = SettingsEditor.UserGetDomainAtStartup
+            If TempBoolean Is Nothing Then
+                TempBoolean = SettingsEditor.UserGetDomainAtStartup
             Else
                 GetDomainAtStartupSetViaGpo = True
             End If
 
-            _GetDomainAtStartup = TempString.Value
+            _GetDomainAtStartup = TempBoolean.Value
         Catch ex As Exception
             LastError = ex.Message
             SettingsErrors &= "GetDomainAtStartup" & Environment.NewLine
         End Try
 
         Try
-            Dim TempString As Boolean? = Nothing
+            Dim TempBoolean As Boolean? = Nothing
 
-            TempString = SettingsEditor.GpoShowNewQueryOptionsDialog
+            TempBoolean = SettingsEditor.GpoShowNewQueryOptionsDialog
 
-            If TempString Is Nothing Then
-                TempString = SettingsEditor.UserShowNewQueryOptionsDialog
+            If TempBoolean Is Nothing Then
+                TempBoolean = SettingsEditor.UserShowNewQueryOptionsDialog
             Else
                 ShowNewQueryOptionsDialogSetViaGpo = True
             End If
 
-            _ShowNewQueryOptionsDialog = TempString.Value
+            _ShowNewQueryOptionsDialog = TempBoolean.Value
         Catch ex As Exception
             LastError = ex.Message
             SettingsErrors &= "ShowNewQueryOptionsDialog" & Environment.NewLine
         End Try
 
         Try
-            Dim TempString As Boolean? = Nothing
+            Dim TempBoolean As Boolean? = Nothing
 
-            TempString = SettingsEditor.GpoAppendParentContainers
+            TempBoolean = SettingsEditor.GpoAppendParentContainers
 
-            If TempString Is Nothing Then
-                TempString = SettingsEditor.UserAppendParentContainers
+            If TempBoolean Is Nothing Then
+                TempBoolean = SettingsEditor.UserAppendParentContainers
             Else
                 AppendParentContainersSetViaGpo = True
             End If
 
-            _AppendParentContainers = TempString.Value
+            _AppendParentContainers = TempBoolean.Value
         Catch ex As Exception
             LastError = ex.Message
             SettingsErrors &= "AppendParentContainers" & Environment.NewLine
         End Try
 
         Try
-            Dim TempString As Boolean? = Nothing
+            Dim TempBoolean As Boolean? = Nothing
 
-            TempString = SettingsEditor.GpoCheckForUpdates
+            TempBoolean = SettingsEditor.GpoCheckForUpdates
 
-            If TempString Is Nothing Then
-                TempString = SettingsEditor.UserCheckForUpdates
+            If TempBoolean Is Nothing Then
+                TempBoolean = SettingsEditor.UserCheckForUpdates
             Else
                 CheckForUpdatesSetViaGpo = True
             End If
 
-            _CheckForUpdates = TempString.Value
+            _CheckForUpdates = TempBoolean.Value
         Catch ex As Exception
             LastError = ex.Message
             SettingsErrors &= "CheckForUpdates" & Environment.NewLine
         End Try
 
         Try
-            Dim TempString As Boolean? = Nothing
+            Dim TempBoolean As Boolean? = Nothing
 
-            TempString = SettingsEditor.GpoSeparateLines
+            TempBoolean = SettingsEditor.GpoSeparateLines
 
-            If TempString Is Nothing Then
-                TempString = SettingsEditor.UserSeparateLines
+            If TempBoolean Is Nothing Then
+                TempBoolean = SettingsEditor.UserSeparateLines
             Else
                 SeparateLinesSetViaGpo = True
             End If
 
-            _SeparateLines = TempString.Value
+            _SeparateLines = TempBoolean.Value
         Catch ex As Exception
             LastError = ex.Message
             SettingsErrors &= "SeparateLines" & Environment.NewLine
         End Try
 
         Try
-            Dim TempString As Boolean? = Nothing
+            Dim TempBoolean As Boolean? = Nothing
 
-            TempString = SettingsEditor.GpoShowFullDNs
+            TempBoolean = SettingsEditor.GpoShowFullDNs
 
-            If TempString Is Nothing Then
-                TempString = SettingsEditor.UserShowFullDNs
+            If TempBoolean Is Nothing Then
+                TempBoolean = SettingsEditor.UserShowFullDNs
             Else
                 ShowFullDNsSetViaGpo = True
             End If
 
-            _ShowFullDNs = TempString.Value
+            _ShowFullDNs = TempBoolean.Value
         Catch ex As Exception
             LastError = ex.Message
             SettingsErrors &= "ShowFullDNs" & Environment.NewLine
         End Try
 
         Try
-            Dim TempString As Boolean? = Nothing
+            Dim TempBoolean As Boolean? = Nothing
 
-            TempString = SettingsEditor.GpoGroupAttributes
+            TempBoolean = SettingsEditor.GpoGroupAttributes
 
-            If TempString Is Nothing Then
-                TempString = SettingsEditor.UserGroupAttributes
+            If TempBoolean Is Nothing Then
+                TempBoolean = SettingsEditor.UserGroupAttributes
             Else
                 GroupAttributesSetViaGpo = True
             End If
 
-            _GroupAttributes = TempString.Value
+            _GroupAttributes = TempBoolean.Value
         Catch ex As Exception
             LastError = ex.Message
             SettingsErrors &= "GroupAttributes" & Environment.NewLine
         End Try
 
         Try
-            Dim TempString As Boolean? = Nothing
+            Dim TempBoolean As Boolean? = Nothing
 
-            TempString = SettingsEditor.GpoRememberAttributeSelections
+            TempBoolean = SettingsEditor.GpoRememberAttributeSelections
 
-            If TempString Is Nothing Then
-                TempString = SettingsEditor.UserRememberAttributeSelections
+            If TempBoolean Is Nothing Then
+                TempBoolean = SettingsEditor.UserRememberAttributeSelections
             Else
                 RememberAttributesSetViaGpo = True
             End If
 
-            _RememberAttributeSelections = TempString.Value
+            _RememberAttributeSelections = TempBoolean.Value
         Catch ex As Exception
             LastError = ex.Message
             SettingsErrors &= "RememberAttributeSelections" & Environment.NewLine
@@ -612,45 +612,45 @@ Friend Class Helper
         End Try
 
         Try
-            Dim TempString As Boolean? = Nothing
+            Dim TempBoolean As Boolean? = Nothing
 
-            TempString = SettingsEditor.GpoDefaultContainerIncludeSub
+            TempBoolean = SettingsEditor.GpoDefaultContainerIncludeSub
 
-            If TempString Is Nothing Then
-                TempString = SettingsEditor.UserDefaultContainerIncludeSub
+            If TempBoolean Is Nothing Then
+                TempBoolean = SettingsEditor.UserDefaultContainerIncludeSub
             Else
                 DefaultContainerIncludeSubSetViaGpo = True
             End If
 
-            _DefaultContainerIncludeSub = TempString.Value
+            _DefaultContainerIncludeSub = TempBoolean.Value
         Catch ex As Exception
             LastError = ex.Message
             SettingsErrors &= "DefaultContainerIncludeSub" & Environment.NewLine
         End Try
 
         Try
-            Dim TempString As Boolean? = Nothing
+            Dim TempBoolean As Boolean? = Nothing
 
-            TempString = SettingsEditor.GpoStopOnSingleDCFailure
+            TempBoolean = SettingsEditor.GpoStopOnSingleDCFailure
 
-            If TempString Is Nothing Then
-                TempString = SettingsEditor.UserStopOnSingleDCFailure
+            If TempBoolean Is Nothing Then
+                TempBoolean = SettingsEditor.UserStopOnSingleDCFailure
             Else
                 StopOnSingleDCFailureSetViaGpo = True
             End If
 
-            _StopOnSingleDCFailure = TempString.Value
+            _StopOnSingleDCFailure = TempBoolean.Value
         Catch ex As Exception
             LastError = ex.Message
             SettingsErrors &= "StopOnSingleDCFailure" & Environment.NewLine
         End Try
 
         Try
-            Dim TempString As Boolean? = Nothing
+            Dim TempBoolean As Boolean? = Nothing
 
-            TempString = SettingsEditor.GpoForceDefaultSearchLocation
+            TempBoolean = SettingsEditor.GpoForceDefaultSearchLocation
 
-            If TempString Is Nothing OrElse Not TempString Then
+            If TempBoolean Is Nothing OrElse Not TempBoolean Then
                 ForceDefaultSearchLocation = False
             Else
                 ForceDefaultSearchLocation = True
