@@ -1977,7 +1977,7 @@ Public Class QueryRunner
             ' This sAMAccountType value selects the computer lookup, and every other type uses
             ' the user lookup. A result of Date.MinValue means no logon time, so no value is
             ' returned.
-            If adAcctType = 805306369 Then
+            If adAcctType = ActiveDirectoryHelper.COMPUTER_SAM_TYPE Then
               lastLogon = ActiveDirectoryHelper.GetComputerLastLogonTime(AdObject)
             Else
               lastLogon = ActiveDirectoryHelper.GetUserLastLogonTime(AdObject)
