@@ -217,75 +217,69 @@ namespace Prinovan.AdInfo
 
 		public static string DecryptString(string EncryptedString)
 		{
-			string str;
 			if (string.IsNullOrEmpty(EncryptedString))
 			{
-				str = string.Empty;
+				return string.Empty;
 			}
 			else
 			{
-				str = Keys.Decrypt(EncryptedString, "PASSPHRASE_PLACEHOLDER", "SALT_PLACEHOLDER", 2, "IV_PLACEHOLDER01", 256);
+				return Keys.Decrypt(EncryptedString, "PASSPHRASE_PLACEHOLDER", "SALT_PLACEHOLDER", 2, "IV_PLACEHOLDER01", 256);
 			}
-			return str;
 		}
 
 		public static string EncryptString(string PlainString)
 		{
-			string str;
 			if (string.IsNullOrEmpty(PlainString))
 			{
-				str = string.Empty;
+				return string.Empty;
 			}
 			else
 			{
-				str = Keys.Encrypt(PlainString, "PASSPHRASE_PLACEHOLDER", "SALT_PLACEHOLDER", 2, "IV_PLACEHOLDER01", 256);
+				return Keys.Encrypt(PlainString, "PASSPHRASE_PLACEHOLDER", "SALT_PLACEHOLDER", 2, "IV_PLACEHOLDER01", 256);
 			}
-			return str;
 		}
 
 		private static string Encrypt(string plainText, string passPhrase, string saltValue, int passwordIterations, string initVector, int keySize)
 		{
-			string base64String;
-			byte[] bytes = Encoding.ASCII.GetBytes(initVector);
-			byte[] numArray = Encoding.ASCII.GetBytes(saltValue);
-			byte[] bytes1 = Encoding.UTF8.GetBytes(plainText);
-			byte[] bytes2 = (new Rfc2898DeriveBytes(passPhrase, numArray, passwordIterations)).GetBytes(checked((int)Math.Round((double)keySize / 8)));
+			byte[] initVectorBytes = Encoding.ASCII.GetBytes(initVector);
+			byte[] saltValueBytes = Encoding.ASCII.GetBytes(saltValue);
+			byte[] plainTextBytes = Encoding.UTF8.GetBytes(plainText);
+			byte[] keyBytes = (new Rfc2898DeriveBytes(passPhrase, saltValueBytes, passwordIterations)).GetBytes(checked((int)Math.Round((double)keySize / 8)));
             ICryptoTransform cryptoTransform = (new AesCryptoServiceProvider()
 			{
 				Mode = CipherMode.CBC
-			}).CreateEncryptor(bytes2, bytes);
+			}).CreateEncryptor(keyBytes, initVectorBytes);
             using (MemoryStream memoryStream = new MemoryStream())
 			{
 				using (CryptoStream cryptoStream = new CryptoStream(memoryStream, cryptoTransform, CryptoStreamMode.Write))
 				{
-					cryptoStream.Write(bytes1, 0, bytes1.Length);
+					cryptoStream.Write(plainTextBytes, 0, plainTextBytes.Length);
 					cryptoStream.FlushFinalBlock();
-					byte[] array = memoryStream.ToArray();
+					byte[] cipherTextBytes = memoryStream.ToArray();
 					memoryStream.Close();
 					cryptoStream.Close();
-					base64String = Convert.ToBase64String(array);
-					return base64String;
+					return Convert.ToBase64String(cipherTextBytes);
 				}
 			}
 		}
 
 		private static string Decrypt(string cipherText, string passPhrase, string saltValue, int passwordIterations, string initVector, int keySize)
 		{
-			byte[] bytes = Encoding.ASCII.GetBytes(initVector);
-			byte[] numArray = Encoding.ASCII.GetBytes(saltValue);
-			byte[] sequence = Convert.FromBase64String(cipherText);
-			byte[] bytes1 = (new Rfc2898DeriveBytes(passPhrase, numArray, passwordIterations)).GetBytes(checked((int)Math.Round((double)keySize / 8)));
+			byte[] initVectorBytes = Encoding.ASCII.GetBytes(initVector);
+			byte[] saltValueBytes = Encoding.ASCII.GetBytes(saltValue);
+			byte[] cipherTextBytes = Convert.FromBase64String(cipherText);
+			byte[] keyBytes = (new Rfc2898DeriveBytes(passPhrase, saltValueBytes, passwordIterations)).GetBytes(checked((int)Math.Round((double)keySize / 8)));
 			ICryptoTransform cryptoTransform = (new AesCryptoServiceProvider()
 			{
 				Mode = CipherMode.CBC
-			}).CreateDecryptor(bytes1, bytes);
-			MemoryStream memoryStream = new MemoryStream(sequence);
+			}).CreateDecryptor(keyBytes, initVectorBytes);
+			MemoryStream memoryStream = new MemoryStream(cipherTextBytes);
 			CryptoStream cryptoStream = new CryptoStream(memoryStream, cryptoTransform, CryptoStreamMode.Read);
-			byte[] numArray1 = new byte[checked(sequence.Length + 1)];
-			int num = cryptoStream.Read(numArray1, 0, numArray1.Length);
+			byte[] plainTextBytes = new byte[checked(cipherTextBytes.Length + 1)];
+			int decryptedByteCount = cryptoStream.Read(plainTextBytes, 0, plainTextBytes.Length);
 			memoryStream.Close();
 			cryptoStream.Close();
-			return Encoding.UTF8.GetString(numArray1, 0, num);
+			return Encoding.UTF8.GetString(plainTextBytes, 0, decryptedByteCount);
 		}
 	}
 }
