@@ -117,7 +117,7 @@ Public Class AddParameterDialog
         pDiag.ConnectAsPassword = ADInfo.Helper.ConnectionPassword
         pDiag.ConnectAsUsername = ADInfo.Helper.ConnectionUsername
         pDiag.ParamTitleLbl.Text = "Find " + GetFriendlyObjectTypeName(SelectedObjectType) + "s where " + attribute.DisplayName + " " + _
-                                    QueryParameterOperator.GetOperatorDisplayName(CType(Me.OperatorCbo.SelectedItem, QueryParameterOperator).OperatorType)
+                                    QueryParameterOperator.GetOperatorDisplayName(createdOperator.OperatorType)
         pDiag.DomainName = ADInfo.Helper.DomainName
         pDiag.MainImage.Image = Helper.getImageFromObjectType(Me._SelectedObjectType)
 

@@ -117,8 +117,7 @@ Public Class SelectAttributesAndContainerDialog
         diag.Username = ConnectionUsername
         diag.Password = ConnectionPassword
         diag.Title = "Select the container or OU to be searched"
-        Dim result = diag.ShowDialog
-        If result Then
+        If diag.ShowDialog Then
             OUBox.Text = diag.SelectedContainer
         End If
     End Sub
