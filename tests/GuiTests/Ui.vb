@@ -71,14 +71,19 @@ Public Module Ui
             SettingsEditor.UserUseSsl = False
             SettingsEditor.UserDomainControllers = New List(Of String)
             SettingsEditor.UserProxyAddress = String.Empty
+            Helper.UserQueryFileLocations = New List(Of String)
         End If
         Dim Main As New MainForm
-        ' A username remembered from an earlier start asks for its password
-        Answering(Sub() Main.Show(), Sub(Window)
-                                         If TypeOf Window Is EnterCredentialsDialog Then CType(Window, EnterCredentialsDialog).PassBox.Text = Password
-                                         Window.DialogResult = DialogResult.OK
-                                     End Sub)
-        WaitFor(Function() Main.StatusLbl.Text.Contains("query files loaded"))
+        ' A username remembered from an earlier start asks for its password; the list of startup errors (another
+        ' XML file in a query location) opens once the query files are loaded, so it is answered while they load
+        Dim Answer As Action(Of Form) = Sub(Window)
+                                            If TypeOf Window Is EnterCredentialsDialog Then CType(Window, EnterCredentialsDialog).PassBox.Text = Password
+                                            Window.DialogResult = DialogResult.OK
+                                        End Sub
+        Answering(Sub()
+                      Main.Show()
+                      WaitFor(Function() Main.StatusLbl.Text.Contains("query files loaded"))
+                  End Sub, Answer, Answer)
         Return Main
     End Function
 
