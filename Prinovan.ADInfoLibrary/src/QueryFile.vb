@@ -319,31 +319,33 @@ Public Class QueryFile
     End Sub
 
     Public Shared Sub SaveToFile(XmlLocation As String, QueryToSave As Query)
-        Try
-            ' Any earlier version is deleted before writing begins. If writing then fails,
-            ' neither the old file nor the new one remains.
-            If File.Exists(XmlLocation) Then
-                File.Delete(XmlLocation)
-            End If
-        Catch ex As Exception
-            Throw New ApplicationException("Error deleting existing XML file: " & ex.Message)
-        End Try
-
-        Dim XmlWriter As XmlWriter = XmlWriter.Create(XmlLocation, New XmlWriterSettings() With {.Indent = True})
+        ' The query is written to a temporary file beside the target first. Any earlier version
+        ' is deleted only once writing has succeeded, so a failed save leaves it in place.
+        Dim TempLocation As String = XmlLocation & ".tmp"
+        Dim XmlWriter As XmlWriter = XmlWriter.Create(TempLocation, New XmlWriterSettings() With {.Indent = True})
         Try
             GenerateXml(XmlWriter, QueryToSave)
         Catch ex As Exception
             ' The writer is closed before the delete because it still holds the file open.
             Try
                 XmlWriter.Close()
-                If File.Exists(XmlLocation) Then
-                    File.Delete(XmlLocation)
+                If File.Exists(TempLocation) Then
+                    File.Delete(TempLocation)
                 End If
             Catch eEx As Exception
                 Throw New ApplicationException("Error encountered whilst writing to XML file: " & ex.Message & " " & vbNewLine & "An error was also encountered whilst attempting to delete the incomplete XML file: " & eEx.Message)
             End Try
             Throw New ApplicationException("Error encountered whilst writing to XML file: " & ex.Message)
         End Try
+
+        Try
+            If File.Exists(XmlLocation) Then
+                File.Delete(XmlLocation)
+            End If
+        Catch ex As Exception
+            Throw New ApplicationException("Error deleting existing XML file: " & ex.Message)
+        End Try
+        File.Move(TempLocation, XmlLocation)
     End Sub
 
     ''' <summary>

@@ -703,7 +703,9 @@ Public Class QueryRunner
                     If IncludedAttributes.Contains(ResultParameter.Attribute) Then
 
                       If ResultParameter.Attribute.TypeOfValue = ADAttribute.ExpectedValueType.ADObjectNameValue Then
-                        If ResultParameter.Attribute.MultiValue = True Then
+                        If TypeOf ParameterAttributeValue Is String AndAlso CStr(ParameterAttributeValue) = ATTRIBUTE_NO_VALUE Then
+                          AttributesAndValues.Add(ResultParameter.Attribute.UniqueID, ATTRIBUTE_NO_VALUE)
+                        ElseIf ResultParameter.Attribute.MultiValue = True Then
                           AttributesAndValues.Add(ResultParameter.Attribute.UniqueID, CombineMultipleObjectNames(CType(ParameterAttributeValue, List(Of String)), True))
                         Else
                           AttributesAndValues.Add(ResultParameter.Attribute.UniqueID, ActiveDirectoryHelper.GetCnFromDistinguishedName(CStr(ParameterAttributeValue)))

@@ -29,6 +29,22 @@ Public Class DomainTests
     End Sub
 
     <Fact>
+    Public Sub AnIncludedMultiValuedNameParameterKeepsObjectsWithoutAValue()
+        Dim SeeAlso = ADAttribute.LookupAttributeDetails("seeAlso", DomainName, Username, Password)
+        ADAttribute.CustomAttributes.Add(SeeAlso)
+        Try
+            Dim Query As New Query With {.Name = "See also does not contain", .Type = Query.ObjectType.Users}
+            Query.Parameters.Add(New QueryParameter With {.Attribute = SeeAlso, .SpecifiedOperator = New QueryParameterOperator(QueryParameterOperator.ParameterOperator.DoesNotContain), .Value = "CN=Nobody,DC=adinfo,DC=test"})
+            Dim Run = RunQuery(Query, {"Cn", SeeAlso.UniqueID})
+
+            Assert.DoesNotContain(Run.Updates, Function(U) U.Type = QueryRunner.QueryProgressUpdatedEventArgs.UpdateType.ErrorUpdate)
+            Assert.Equal("", Run.Results.First(Function(R) CStr(R.Attributes("Cn")) = "Alice Smith").Attributes(SeeAlso.UniqueID))
+        Finally
+            ADAttribute.CustomAttributes.Remove(SeeAlso)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NonReplicatedLastLogonIsReadFromEveryDomainController()
         Dim Run = RunQuery(New Query With {.Name = "Last logon", .Type = Query.ObjectType.Users}, {"Cn", "LastLogon", "LastLogonDC"})
 

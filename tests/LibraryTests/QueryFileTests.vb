@@ -28,6 +28,19 @@ Public Class QueryFileTests
     End Sub
 
     <Fact>
+    Public Sub AFailedSaveOverAQueryKeepsTheSavedOne()
+        Dim FilePath = Path.Combine(Path.GetTempPath, "QueryFileTests.Failed.xml")
+        QueryFile.SaveToFile(FilePath, New Query With {.Name = "Saved", .Type = Query.ObjectType.Users})
+        Dim Failing As New Query With {.Name = "Failing", .Type = Query.ObjectType.Users}
+        Failing.Parameters.Add(New QueryParameter With {.Attribute = ADAttribute.FromString("Surname"), .SpecifiedOperator = New QueryParameterOperator(QueryParameterOperator.ParameterOperator.Equals)})
+
+        Assert.Throws(Of ApplicationException)(Sub() QueryFile.SaveToFile(FilePath, Failing))
+        Dim Loaded = QueryFile.LoadFromFile(FilePath)
+        File.Delete(FilePath)
+        Assert.Equal("Saved", Loaded.Name)
+    End Sub
+
+    <Fact>
     Public Sub AnUnknownParameterAttributeIsReportedAsTheQueryProblem()
         Dim Loaded = QueryFile.LoadFromString("<Query><QueryType>7</QueryType><Name>Q</Name><AllowModify>True</AllowModify><CreatedOn>1/1/2026</CreatedOn><Author>A</Author>" &
                                               "<Parameters><Parameter><Attribute>NoSuchAttribute</Attribute><Operator>is</Operator><Prompt>False</Prompt><Value>x</Value></Parameter></Parameters></Query>")
